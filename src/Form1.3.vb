@@ -1,6 +1,5 @@
 Imports System.Drawing.Printing
 Imports System.IO
-Imports System.Windows.Forms.ComboBox
 Imports System.Windows.Forms.DataVisualization.Charting
 Imports System.Math
 Imports VB = Microsoft.VisualBasic

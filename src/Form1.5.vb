@@ -402,7 +402,7 @@ Partial Public Class form1
         End If
     End Sub
 
-    Private Sub ItemParameterDataToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem11.Click
+    Private Sub ItemParameterDataToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem11.Click, ItemToolStripMenuItem1.Click
         Dim s As Integer
 
         SaveFileDialog3.Filter = "WinGen extended item paramater files (*.wgix)|*.wgix|All Files (*.*)|*.*"

@@ -61,7 +61,7 @@ Partial Public Class form1
     ''' All nine names on this line are String. As class fields they start as Nothing, not as an
     ''' empty string, so code that reads one before it is set gets Nothing.
     ''' </summary>
-    Dim filenames, fullfilename, filename, path, batchfile, extension, ofilename, filenamenow, ext As String
+    Dim filenames, fullfilename, filename, batchfile, extension, ofilename, filenamenow, ext As String
     ''' <summary>
     ''' Boolean class fields start as False until assigned. The same holds for getVariableError.
     ''' </summary>
