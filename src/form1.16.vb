@@ -4,33 +4,34 @@ Partial Public Class form1
 #Region "Error statistics"
 
     ''' <summary>
-    ''' The persons whose true theta(dimension) lies in [lower, upper). A person at the highest
-    ''' true theta also counts when upper is that theta, so the overall figures, which pass the
-    ''' minimum and the maximum, cover every person.
+    ''' Mean of value over the persons whose true theta(dimension) lies in [lower, upper), NaN when
+    ''' there are none. A person at the highest true theta also counts when upper is that theta, so
+    ''' the overall figures, which pass the minimum and the maximum, cover every person.
     ''' </summary>
-    Private Function PersonsInRange(ByVal persons As List(Of Person), ByVal dimension As Integer, ByVal lower As Double, ByVal upper As Double) As List(Of Person)
+    Private Function MeanInRange(ByVal persons As List(Of Person), ByVal dimension As Integer, ByVal lower As Double, ByVal upper As Double, ByVal value As Func(Of Person, Double)) As Double
         Dim highest As Double = persons.Max(Function(p) p.theta(dimension))
-        Return persons.Where(Function(p) p.theta(dimension) >= lower And (p.theta(dimension) < upper Or (p.theta(dimension) = upper And upper = highest))).ToList
+        Dim inRange = persons.Where(Function(p) p.theta(dimension) >= lower And (p.theta(dimension) < upper Or (p.theta(dimension) = upper And upper = highest))).ToList
+        Return inRange.Sum(value) / inRange.Count
     End Function
 
     Private Function CBIAS(ByVal persons As List(Of Person), ByVal dimension As Integer, ByVal lower As Double, ByVal upper As Double) As Double
-        Return PersonsInRange(persons, dimension, lower, upper).Average(Function(p) p.thetaEst(dimension) - p.theta(dimension))
+        Return MeanInRange(persons, dimension, lower, upper, Function(p) p.thetaEst(dimension) - p.theta(dimension))
     End Function
 
     Private Function CRMSE(ByVal persons As List(Of Person), ByVal dimension As Integer, ByVal lower As Double, ByVal upper As Double) As Double
-        Return Math.Sqrt(PersonsInRange(persons, dimension, lower, upper).Average(Function(p) (p.thetaEst(dimension) - p.theta(dimension)) ^ 2))
+        Return Math.Sqrt(MeanInRange(persons, dimension, lower, upper, Function(p) (p.thetaEst(dimension) - p.theta(dimension)) ^ 2))
     End Function
 
     Private Function CMAE(ByVal persons As List(Of Person), ByVal dimension As Integer, ByVal lower As Double, ByVal upper As Double) As Double
-        Return PersonsInRange(persons, dimension, lower, upper).Average(Function(p) Math.Abs(p.thetaEst(dimension) - p.theta(dimension)))
+        Return MeanInRange(persons, dimension, lower, upper, Function(p) Math.Abs(p.thetaEst(dimension) - p.theta(dimension)))
     End Function
 
     Private Function CSEE(ByVal persons As List(Of Person), ByVal dimension As Integer, ByVal lower As Double, ByVal upper As Double) As Double
-        Return PersonsInRange(persons, dimension, lower, upper).Average(Function(p) p.thetaEstSEE(dimension))
+        Return MeanInRange(persons, dimension, lower, upper, Function(p) p.thetaEstSEE(dimension))
     End Function
 
     Private Function CTestLength(ByVal persons As List(Of Person), ByVal dimension As Integer, ByVal lower As Double, ByVal upper As Double) As Double
-        Return PersonsInRange(persons, dimension, lower, upper).Average(Function(p) CDbl(p.NOfAdministeredItems))
+        Return MeanInRange(persons, dimension, lower, upper, Function(p) p.NOfAdministeredItems)
     End Function
 
 #End Region
