@@ -3199,7 +3199,7 @@ Partial Public Class form1
         Me.ItemBox.HorizontalScrollbar = True
         Me.ItemBox.Location = New System.Drawing.Point(522, 22)
         Me.ItemBox.Name = "ItemBox"
-        Me.ItemBox.SelectionMode = System.Windows.Forms.SelectionMode.None
+        Me.ItemBox.SelectionMode = System.Windows.Forms.SelectionMode.MultiExtended
         Me.ItemBox.Size = New System.Drawing.Size(354, 524)
         Me.ItemBox.TabIndex = 102
         '

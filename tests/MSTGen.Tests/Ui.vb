@@ -44,7 +44,7 @@ Module Ui
                     If open.Modal Then
                         seen.Add(open.Text)
                         If inspect IsNot Nothing Then inspect(open)
-                        open.Close()
+                        If open.Visible Then open.Close()
                     End If
                 Next
             End Sub
@@ -56,6 +56,18 @@ Module Ui
             closer.Dispose()
         End Try
         Return seen
+    End Function
+
+    ''' <summary>
+    ''' Answers a file dialog as a user does: types the full path as the file name and presses
+    ''' Open or Save. Other windows are left to Dialogs to close.
+    ''' </summary>
+    Function FileAnswer(ByVal fullPath As String) As Action(Of Form)
+        Return Sub(dlg)
+                   If dlg.GetType.Name <> "DialogForm" Then Return
+                   dlg.Controls.OfType(Of ComboBox).First(Function(box) Not box.Text.Contains("(*.")).Text = fullPath
+                   dlg.Controls.OfType(Of Button).First(Function(button) button.Text = "Open" Or button.Text = "Save").PerformClick()
+               End Sub
     End Function
 
     ''' <summary>Calls one of form1's own (private) members, as its handlers do.</summary>
