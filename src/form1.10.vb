@@ -9,18 +9,18 @@ Partial Public Class form1
 
         Call ProcessingModeOn()
 
-        ' Calling Rnd with a negative argument before Randomize with the seed makes the random
-        ' sequence repeat on every run with the same seedValue. Randomize alone would not reset an
-        ' already running sequence.
-        Rnd(-1)
-        Randomize(seedValue)
-
         Call GetVariables()
 
         If getVariableError = True Then
             Call ProcessingModeOff()
             Exit Sub
         End If
+
+        ' Calling Rnd with a negative argument before Randomize with the seed makes the random
+        ' sequence repeat on every run with the same seedValue. Randomize alone would not reset an
+        ' already running sequence.
+        Rnd(-1)
+        Randomize(seedValue)
 
         '#### opening log files
 

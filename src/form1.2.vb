@@ -477,11 +477,12 @@ Partial Public Class form1
 
         Next
 
+        ' The list must start empty, because Itempool_DIF(i - 1) below must address the item
+        ' just added.
+        Itempool_DIF.Clear()
         For i = 1 To m
             itemID(i) = i
-            ' The list must start empty, because Itempool_DIF(i - 1) below must address the item
-            ' just added.
-            Itempool_DIF.Add(New Item(itemID(i), cont(i), model(i), D, Format(a(i, 1), "#0.000"), Format(b(i, 1), "#0.000"), Format(c(i, 1), "#0.000"), "", -99, ""))
+            Itempool_DIF.Add(New Item(itemID(i), cont(i), model(i), D, Format(dif_a(i, 1), "#0.000"), Format(dif_b(i, 1), "#0.000"), Format(dif_c(i, 1), "#0.000"), "", -99, ""))
             Itempool_DIF(i - 1).delta = delta(i)
         Next
 

@@ -26,7 +26,7 @@ Module Data
     End Function
 
     ''' <summary>Three stages, 1-2-2, of five items each over a bank of 25.</summary>
-    ReadOnly Panel As String = "1:1" & vbCrLf & "2:2,3" & vbCrLf & "3:4,5" & vbCrLf & "MI" & vbCrLf &
+    Public ReadOnly ThreeStages As String = "1:1" & vbCrLf & "2:2,3" & vbCrLf & "3:4,5" & vbCrLf & "MI" & vbCrLf &
         "1:11,12,13,14,15" & vbCrLf & "2:1,2,3,4,5" & vbCrLf & "3:21,22,23,24,25" & vbCrLf & "4:6,7,8,9,10" & vbCrLf & "5:16,17,18,19,20" & vbCrLf
 
     ''' <summary>
@@ -45,6 +45,7 @@ Module Data
 
     ''' <summary>Runs the simulation with Run Simulation; returns the result lines split at tabs.</summary>
     Function Run(ByVal f As form1) As List(Of String())
+        Reveal(f.Button1)
         Dim seen = Dialogs(Sub() f.Button1.PerformClick())
         Assert.Empty(seen)
         Return File.ReadAllLines(f.TextBox4.Text).Select(Function(l) l.Split(CChar(vbTab))).ToList

@@ -70,6 +70,15 @@ Module Ui
                End Sub
     End Function
 
+    ''' <summary>Turns to the tab that holds the control, so that it can be clicked.</summary>
+    Sub Reveal(ByVal target As Control)
+        Dim parent As Control = target.Parent
+        While parent IsNot Nothing
+            If TypeOf parent Is TabPage Then CType(parent.Parent, TabControl).SelectedTab = CType(parent, TabPage)
+            parent = parent.Parent
+        End While
+    End Sub
+
     ''' <summary>Calls one of form1's own (private) members, as its handlers do.</summary>
     Function Invoke(ByVal f As form1, ByVal name As String, ParamArray args() As Object) As Object
         Try
