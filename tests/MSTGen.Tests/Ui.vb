@@ -3,6 +3,9 @@ Imports System.Runtime.ExceptionServices
 Imports System.Threading
 Imports MSTGen
 
+' Modal windows are found through Application.OpenForms, which all threads share: one test at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Runs a test on a thread of its own with form1 made as the program's start makes it: My.Forms'
 ''' default instance (one per thread), shown. Modal windows opened meanwhile are closed by Dialogs.
