@@ -1,5 +1,3 @@
-Imports ZedGraph
-
 ''' <summary>
 ''' Histogram of the true thetas in form1's ThetaGrid (column 1), in 20 bins from the lowest to
 ''' the highest value.
@@ -12,7 +10,7 @@ Public Class Form2
             If Not row.IsNewRow Then thetas.Add(CDbl(row.Cells(1).Value))
         Next
 
-        Dim pane As GraphPane = ZedGraphControl1.GraphPane
+        Dim pane As ZedGraph.GraphPane = ZedGraphControl1.GraphPane
         pane.CurveList.Clear()
         pane.Title.Text = "Histogram of True Thetas (N = " & thetas.Count & ")"
         pane.XAxis.Title.Text = "Theta"
@@ -26,7 +24,7 @@ Public Class Form2
         For Each t In thetas
             counts(Math.Min(nBins - 1, CInt(Math.Floor((t - lowest) / width)))) += 1
         Next
-        Dim points As New PointPairList
+        Dim points As New ZedGraph.PointPairList
         For k = 0 To nBins - 1
             points.Add(lowest + (k + 0.5) * width, counts(k))
         Next

@@ -1,5 +1,3 @@
-Imports ZedGraph
-
 ''' <summary>
 ''' Item response functions of form1's item bank (the items selected in ItemBox, or all of them),
 ''' P = c + (1 - c) / (1 + exp(-D a (theta - b))) from form1's a, b, c and D.
@@ -13,7 +11,7 @@ Public Class Form3
         Next
         If items.Count = 0 Then items.AddRange(Enumerable.Range(1, form1.m))
 
-        Dim pane As GraphPane = ZedGraphControl1.GraphPane
+        Dim pane As ZedGraph.GraphPane = ZedGraphControl1.GraphPane
         pane.CurveList.Clear()
         pane.Title.Text = "Item Response Functions (" & items.Count & " items)"
         pane.XAxis.Title.Text = "Theta"
@@ -23,11 +21,11 @@ Public Class Form3
 
         For Each i In items
             Dim a As Double = form1.a(i, 1), b As Double = form1.b(i, 1), c As Double = form1.c(i, 1)
-            Dim points As New PointPairList
+            Dim points As New ZedGraph.PointPairList
             For theta As Double = -4 To 4.0001 Step 0.1
                 points.Add(theta, c + (1 - c) / (1 + Math.Exp(-form1.D * a * (theta - b))))
             Next
-            pane.AddCurve("Item " & i & " (" & form1.model(i) & ")", points, Color.FromArgb(CInt(60 + (i * 53) Mod 180), CInt((i * 97) Mod 200), CInt((i * 31) Mod 220)), SymbolType.None)
+            pane.AddCurve("Item " & i & " (" & form1.model(i) & ")", points, Color.FromArgb(CInt(60 + (i * 53) Mod 180), CInt((i * 97) Mod 200), CInt((i * 31) Mod 220)), ZedGraph.SymbolType.None)
         Next
 
         pane.Legend.IsVisible = items.Count <= 10

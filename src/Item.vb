@@ -1,5 +1,3 @@
-Imports System.Math
-
 ''' <summary>
 ''' One item of the bank. id is the item's number (1 to m), which also indexes form1's a, b and c
 ''' arrays; module files name items by that number. Responses are drawn with Rnd(), so a run
@@ -64,7 +62,7 @@ Public Class Item
     End Function
 
     Private Function ProbLogistic(ByVal theta As Double) As Double
-        Return c + (1 - c) / (1 + Exp(-D * a * (theta - b)))
+        Return c + (1 - c) / (1 + Math.Exp(-D * a * (theta - b)))
     End Function
 
     ''' <summary>
@@ -72,7 +70,7 @@ Public Class Item
     ''' theta 0 and 1 at theta 1. Theta is kept within the 0..1 scale.
     ''' </summary>
     Private Function ProbRational(ByVal theta As Double) As Double
-        theta = Min(1, Max(0, theta))
-        Return c + (1 - c) / (1 + Pow(b * (1 - theta) / (theta * (1 - b)), a))
+        theta = Math.Min(1, Math.Max(0, theta))
+        Return c + (1 - c) / (1 + Math.Pow(b * (1 - theta) / (theta * (1 - b)), a))
     End Function
 End Class

@@ -1,5 +1,3 @@
-Imports System.Math
-
 ''' <summary>
 ''' A module of a multistage test: its number, its items and the stage it was put in. The
 ''' selection criteria of SelectModule rank a stage's modules by the compute functions.
@@ -55,7 +53,7 @@ Public Class TestModule
     Private Function SD(ByVal values As List(Of Double)) As Double
         If values.Count < 2 Then Return 0
         Dim mean As Double = values.Average
-        Return Sqrt(values.Sum(Function(v) (v - mean) ^ 2) / (values.Count - 1))
+        Return Math.Sqrt(values.Sum(Function(v) (v - mean) ^ 2) / (values.Count - 1))
     End Function
 
     ''' <summary>
@@ -65,7 +63,7 @@ Public Class TestModule
     Public Function computeSumOfModuleInformation(ByVal m As TestModule, ByVal theta As Single, ByVal targetTIFIntervals As Integer, ByVal targetTIFLowerBound As Single, ByVal targetTIFUpperBound As Single, ByVal a(,) As Single, ByVal b(,) As Single, ByVal c(,) As Single, ByVal targetTIFs(,) As Single) As Double
         Dim info As Double = 0
         For Each it In m.itemList
-            Dim q As Double = 1 / (1 + Exp(-it.D * a(it.id, 1) * (theta - b(it.id, 1))))
+            Dim q As Double = 1 / (1 + Math.Exp(-it.D * a(it.id, 1) * (theta - b(it.id, 1))))
             Dim p As Double = c(it.id, 1) + (1 - c(it.id, 1)) * q
             info += it.D ^ 2 * a(it.id, 1) ^ 2 * p * (1 - p) * (q / p) ^ 2
         Next
@@ -83,6 +81,6 @@ Public Class TestModule
     ''' Min D-b: mean absolute distance between the D-score theta and the items' b on the D-scale.
     ''' </summary>
     Public Function computeModuleError(ByVal m As TestModule, ByVal theta As Single, ByVal targetTIFIntervals As Integer, ByVal targetTIFLowerBound As Single, ByVal targetTIFUpperBound As Single, ByVal a(,) As Single, ByVal b(,) As Single, ByVal c(,) As Single, ByVal targetTIFs(,) As Single) As Double
-        Return m.itemList.Average(Function(it) Abs(b(it.id, 1) - theta))
+        Return m.itemList.Average(Function(it) Math.Abs(b(it.id, 1) - theta))
     End Function
 End Class

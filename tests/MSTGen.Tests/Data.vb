@@ -1,5 +1,3 @@
-Imports MSTGen
-
 ''' <summary>
 ''' Input files in the formats the readers take, and the steps that set up a run the way a user
 ''' does on the form.

@@ -1,5 +1,3 @@
-Imports MSTGen
-
 Public Class DataTests
     <Fact>
     Sub GenerateThetasAndTheirMessages()

@@ -1,5 +1,3 @@
-Imports MSTGen
-
 Public Class EstimationTests
     Private Shared Function Estimate(ByVal f As form1, ByVal method As String, ByVal responses As Integer()) As Double
         Dim itemSet(1, 1, responses.Length) As Integer

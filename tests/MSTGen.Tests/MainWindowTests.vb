@@ -1,5 +1,3 @@
-Imports MSTGen
-
 Public Class MainWindowTests
     <Fact>
     Sub MainWindowOpensWhole()

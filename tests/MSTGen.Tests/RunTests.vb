@@ -1,5 +1,3 @@
-Imports MSTGen
-
 Public Class RunTests
     Private Shared Function Column(ByVal rows As List(Of String()), ByVal index As Integer) As Double()
         Return rows.Select(Function(r) CDbl(r(index))).ToArray

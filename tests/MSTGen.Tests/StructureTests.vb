@@ -1,5 +1,3 @@
-Imports MSTGen
-
 Public Class StructureTests
     <Fact>
     Sub ModuleFileFillsStagesAndModules()

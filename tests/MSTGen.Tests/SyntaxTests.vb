@@ -1,5 +1,3 @@
-Imports MSTGen
-
 Public Class SyntaxTests
     Private Shared Function Syntax(ByVal name As String, ByVal out As String) As String
         Return TempFile(name, String.Join(vbCrLf, {

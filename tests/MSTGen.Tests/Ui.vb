@@ -1,8 +1,3 @@
-Imports System.Reflection
-Imports System.Runtime.ExceptionServices
-Imports System.Threading
-Imports MSTGen
-
 ' Modal windows are found through Application.OpenForms, which all threads share: one test at a time.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
