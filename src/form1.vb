@@ -58,7 +58,7 @@ Partial Public Class form1
 
     'for DIF
     ''' <summary>
-    ''' All nine names on this line are String. As class fields they start as Nothing, not as an
+    ''' All eight names on this line are String. As class fields they start as Nothing, not as an
     ''' empty string, so code that reads one before it is set gets Nothing.
     ''' </summary>
     Dim filenames, fullfilename, filename, batchfile, extension, ofilename, filenamenow, ext As String
