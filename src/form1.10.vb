@@ -38,6 +38,8 @@ Partial Public Class form1
             End If
         Catch ex As Exception
             System.Windows.Forms.MessageBox.Show("Encountered an error while creating the output file. Please check the output file. Program aborted.")
+            FileClose(1)
+            Call ProcessingModeOff()
             Exit Sub
         End Try
 
@@ -122,6 +124,7 @@ Partial Public Class form1
                     Me.getVariableError = True
                     System.Windows.Forms.MessageBox.Show("Errors occured during loading the item paramter data. Process aborted.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     TextBox100.AppendText("[" & System.DateTime.Now & "] Errors occured during loading the item paramter data. Process aborted." & vbCrLf)
+                    FileClose(28, 1, 2)
                     Call ProcessingModeOff()
                     Exit Sub
                 End Try
@@ -153,11 +156,14 @@ Partial Public Class form1
                 Me.getVariableError = True
                 System.Windows.Forms.MessageBox.Show("Errors occured during loading the previous item usage data. Process aborted.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 TextBox100.AppendText("[" & System.DateTime.Now & "] Errors occured during loading the previous item usage data. Process aborted." & vbCrLf)
+                FileClose(31, 1, 2)
+                Call ProcessingModeOff()
                 Exit Sub
             End Try
         End If
 
         For iReps = 1 To numReps
+            If CheckBox1.Checked = True And iReps > 1 Then TextBox_n.Text = n : GenTheta() : ProcessingModeOn()
 
             If CheckBox96.Checked = True Then
                 If CheckBox3.Checked = True Then

@@ -407,6 +407,7 @@ Partial Public Class form1
                 TextBox100.AppendText("[" & Now & "] " & n & " examinees were loaded." & vbNewLine)
 
             Catch
+                FileClose(1)
 
                 TextBox100.AppendText("[" & Now & "] MSTGen detected abnormalities in the examinee file, '" & OpenFileDialog2.FileName & "'." & vbNewLine)
 

@@ -101,6 +101,8 @@ Partial Public Class form1
                         End If
                 End Select
             Catch ex As Exception
+                ' readinability leaves its number 1 open when a line of its file fails.
+                FileClose(1)
                 syntaxError = True
             End Try
         Loop

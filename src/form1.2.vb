@@ -183,6 +183,7 @@ Partial Public Class form1
             Catch ex As Exception
                 getVariableError = True
                 MessageBox.Show("Errors occured during loading the initial theta data from the file. Process aborted.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                FileClose(2)
                 Exit Sub
             End Try
         End If
@@ -288,6 +289,7 @@ Partial Public Class form1
             Catch ex As Exception
                 getVariableError = True
                 MessageBox.Show("Errors occured during loading the DIF/drift item data. Process aborted.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                FileClose(2)
                 Exit Sub
             End Try
         End If

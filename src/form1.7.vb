@@ -7,7 +7,7 @@ Partial Public Class form1
 
     ''' <summary>
     ''' Picks a module from the current stage by criterion: 1 takes the largest summed information,
-    ''' 2 the smallest, 3 a random one, 4 the smallest MSE, 5 the smallest error. Any other value
+    ''' 2 the mean b nearest theta, 3 a random one, 4 the smallest MSE, 5 the smallest error. Any other value
     ''' returns -999.
     ''' </summary>
     Private Function SelectModule(ByVal i As Integer, ByVal currentStage As Integer, ByVal theta As Single, ByVal examineeCount As Integer)
@@ -20,7 +20,7 @@ Partial Public Class form1
             Case 1
                 nextModule = (From m In moduleList Order By m.computeSumOfModuleInformation(m, theta, targetTIFIntervals, targetTIFLowerBound, targetTIFUpperBound, a, b, c, targetTIFs) Descending Select m)(0).moduleIndex
             Case 2
-                nextModule = (From m In moduleList Order By m.computeSumOfModuleInformation(m, theta, targetTIFIntervals, targetTIFLowerBound, targetTIFUpperBound, a, b, c, targetTIFs) Select m)(0).moduleIndex
+                nextModule = (From m In moduleList Order By Abs(m.Mean_b - theta) Select m)(0).moduleIndex
             Case 3
                 nextModule = moduleList(rand.Next(moduleList.Count)).moduleIndex
             Case 4

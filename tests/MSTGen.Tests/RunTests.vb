@@ -38,6 +38,11 @@ Public Class RunTests
                 rows = Run(f)
                 Assert.Equal(80, rows.Count)
                 Assert.True(File.Exists(Beside(f, "_2.DAT")))
+
+                f.CheckBox1.Checked = True
+                rows = Run(f)
+                Assert.Equal({40, 40}, rows.GroupBy(Function(r) r(0)).Select(Function(g) g.Count))
+                Assert.NotEqual(rows.Take(40).Select(Function(r) r(2)), rows.Skip(40).Select(Function(r) r(2)))
             End Sub)
     End Sub
 
@@ -69,15 +74,16 @@ Public Class RunTests
             Sub(f)
                 Prepare(f, 40, Bank(25), ThreeStages, "criterion")
                 f.CheckBox92.Checked = True
-                For Each pair In {(f.RadioButton11, 1), (f.RadioButton14, -1)}
+                Dim nearness As Func(Of Integer, Double, Double) = Function(md, theta) -Math.Abs(f.Modules(md - 1).Mean_b - theta)
+                For Each pair In {(f.RadioButton11, New Func(Of Integer, Double, Double)(Function(md, theta) Information(f, md, theta))), (f.RadioButton14, nearness)}
                     pair.Item1.Checked = True
                     For Each r In Run(f)
                         Dim path = r(5).Split(","c).Select(Function(x) CInt(x)).ToArray
                         Dim interim = r(8).Split(","c).Select(Function(x) CDbl(x)).ToArray
                         For Each stage In {2, 3}
                             Dim others = f.Stages(stage - 1).moduleList.Select(Function(md) md.moduleIndex)
-                            Dim chosen = pair.Item2 * Information(f, path(stage - 1), interim(stage - 1))
-                            Assert.All(others, Sub(other) Assert.True(chosen >= pair.Item2 * Information(f, other, interim(stage - 1)) - 0.01))
+                            Dim chosen = pair.Item2(path(stage - 1), interim(stage - 1))
+                            Assert.All(others, Sub(other) Assert.True(chosen >= pair.Item2(other, interim(stage - 1)) - 0.01))
                         Next
                     Next
                 Next
@@ -210,6 +216,38 @@ Public Class RunTests
                 Dialogs(Sub() f.Button11.PerformClick(), FileAnswer(TempFile("initial.wge", String.Join(vbCrLf, Enumerable.Range(1, 15).Select(Function(i) i & vbTab & Format(i / 10 - 0.8, "0.0"))) & vbCrLf)))
                 Dim rows = Run(f)
                 Assert.All(Enumerable.Range(0, 15), Sub(k) Assert.Equal((k + 1) / 10 - 0.8, CDbl(rows(k)(8).Split(","c)(0)), 3))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Sub AMistakenExamineeFileLeavesTheNextOpenAndRunWorking()
+        WithForm(
+            Sub(f)
+                Prepare(f, 20, Bank(25), ThreeStages, "reopen")
+                f.RadioButton11.Checked = True
+                Dialogs(Sub() f.ToolStripMenuItem5.PerformClick(), FileAnswer(TempFile("reopen-bad.wge", "1" & vbTab & "0.5" & vbCrLf & "2" & vbTab & "abc" & vbCrLf)))
+                Dialogs(Sub() f.ToolStripMenuItem5.PerformClick(), FileAnswer(TempFile("reopen.wge", String.Join(vbCrLf, Enumerable.Range(1, 30).Select(Function(i) i & vbTab & "0.5")) & vbCrLf)))
+                Assert.Contains("30 examinees were loaded.", f.TextBox100.Text)
+                Assert.Equal(30, Run(f).Count)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Sub AMistakenRunLeavesTheNextRunWorking()
+        WithForm(
+            Sub(f)
+                Prepare(f, 15, Bank(25), ThreeStages, "retry")
+                f.RadioButton11.Checked = True : f.RadioButton47.Checked = True
+                f.TextBox49.Text = TempFile("retry-short.wge", "1" & vbTab & "0" & vbCrLf)
+                Reveal(f.Button1)
+                Assert.Equal({"Error"}, Dialogs(Sub() f.Button1.PerformClick()))
+                f.TextBox49.Text = TempFile("retry.wge", String.Join(vbCrLf, Enumerable.Range(1, 15).Select(Function(i) i & vbTab & "0")) & vbCrLf)
+                Dim right = f.TextBox4.Text
+                f.TextBox4.Text = Path.Combine(Path.GetTempPath(), "mstgen-missing", "retry.txt")
+                Assert.Equal({""}, Dialogs(Sub() f.Button1.PerformClick()))
+                Assert.True(f.Button1.Enabled)
+                f.TextBox4.Text = right
+                Assert.Equal(15, Run(f).Count)
             End Sub)
     End Sub
 End Class
