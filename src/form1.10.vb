@@ -150,6 +150,7 @@ Partial Public Class form1
                     If aLine(1) = "" Then aLine(1) = "0"
                     prevItemUsage(i) = CInt(aLine(1))
                 Next 'i
+                FileClose(31)
 
                 TextBox100.AppendText("[" & System.DateTime.Now & "] previous item usage information from, '" & TextBox17.Text & "' has been loaded." & vbCrLf)
             Catch ex As Exception

@@ -178,6 +178,7 @@ Public Class RunTests
                 Assert.Contains("previous item usage information from", f.TextBox100.Text)
                 Assert.Equal(0.3, f.PAS(15), 5)
                 Assert.Equal(45, f.prevItemUsage(15))
+                Run(f)
 
                 f.RadioButton22.Checked = False
                 f.TextBox17.Text = TempFile("usage-bad.scu", "1 5" & vbCrLf)
