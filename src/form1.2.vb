@@ -411,6 +411,7 @@ Partial Public Class form1
         dif_a = New Single(m, 10) {}
         dif_c = New Single(m, 10) {}
         dif_model = New String(m) {}
+        dif_delta = New Single(m) {}
         dif_cate = New String(m) {}
 
         For i = 1 To m
@@ -459,9 +460,9 @@ Partial Public Class form1
                     dif_c(i, 1) = line(5)
                 End If
             End If
-            If model(i).ToString.ToUpper = "DELTA" Then
+            If model(i).ToString.ToUpper = "DRFM3" Then
                 If wgix Then
-                    ' For DELTA items, the content area comes from the file only in the wgix
+                    ' For DRFM3 items, the content area comes from the file only in the wgix
                     ' layout. Otherwise it is set to 1, which also affects content balancing.
                     cont(i) = CInt(line(1))
                     dif_a(i, 1) = line(4)

@@ -203,6 +203,18 @@ Public Class RunTests
                 Assert.Contains("DIF/drift item data file", f.TextBox100.Text)
                 Assert.All(Enumerable.Range(0, 40), Sub(k) Assert.True(withDif(k) <= plain(k)))
                 Assert.True(withDif.Sum < plain.Sum)
+                Assert.True(f.CheckBox401.Enabled)
+                f.CheckBox401.Checked = True : f.TextBox401.Text = "20"
+                Dim firstOnly = Column(Run(f), 6)
+                Assert.True(firstOnly.Skip(20).Sum > withDif.Skip(20).Sum + 20)
+                ' A DRFM3 pool whose guessing is 0.980 is answered right almost always.
+                f.CheckBox401.Checked = False
+                Invoke(f, "ReadInItem", TempFile("dif-d.wgix", DBank(25)))
+                f.RadioButton121.Checked = True : f.CheckBox91.Checked = True
+                Dim guessing = DBank(25).Replace(vbTab & "0.000" & vbTab, vbTab & "0.980" & vbTab)
+                Dialogs(Sub() f.Button9.PerformClick(), FileAnswer(TempFile("guessing.wgix", guessing)))
+                Dim responses = String.Concat(Run(f).Select(Function(r) r(7)))
+                Assert.True(responses.Count(Function(ch) ch = "1"c) > 0.9 * responses.Length)
             End Sub)
     End Sub
 
