@@ -137,7 +137,7 @@ Partial Public Class form1
                         If Math.Abs(newtheta) < 0.5 Then
                             accpt = rpos1
                         End If
-                        If Math.Abs(newtheta) >= 0.5 Then
+                        If Math.Abs(newtheta) >= 0.5 And sthetainfo(1) <> 99999 Then
                             accpt = rpos2
                         End If
                         Dim onqueuenew As Boolean = False
@@ -206,7 +206,7 @@ Partial Public Class form1
         For k As Integer = 1 To Math.Max(1, j - IP_min) Step 1
             IP(i, k) = 0
         Next k
-        For k As Integer = Math.Max(1, j - IP_min) To Math.Max(1, j - 1) Step 1
+        For k As Integer = Math.Max(1, j - IP_min) To j - 1 Step 1
             IP(i, k) = 1
         Next k
 

@@ -24,7 +24,8 @@ Partial Public Class form1
         Dim dist(3) As String
 
         Try
-            ' Error 13 is the type mismatch that CInt raises when the text is not numeric.
+            ' Error 13 is the type mismatch that CInt raises when the text is not numeric; a count
+            ' too large for an Integer overflows instead.
             If CInt(TextBox_n.Text) > 99999999 Or CInt(TextBox_n.Text) <= 0 Then
                 MessageBox.Show("The number of examinees should be between 1 and 99,999,999", "ERROR")
                 Exit Sub
@@ -33,6 +34,9 @@ Partial Public Class form1
             End If
         Catch ex As Exception When Err.Number = 13
             MessageBox.Show("Please specify the number of examinees first", "Error")
+            Exit Sub
+        Catch ex As OverflowException
+            MessageBox.Show("The number of examinees should be between 1 and 99,999,999", "ERROR")
             Exit Sub
         End Try
 
@@ -489,9 +493,12 @@ L0:
 
     Private Sub ComboBox3_SelectedIndexChanged(sender As Object, e As EventArgs)  'for the two-dimensional
 
-        ' These models leave TextBox10, TextBox2 and ComboBox4 in whatever state the previous
-        ' selection set.
+        ' The b inputs (TextBox10, TextBox2 and ComboBox4) are enabled again for every model that
+        ' reads them, after NON-parametric disabled them.
         If ComboBox3.Text = "1PLM" Or ComboBox3.Text = "PCM" Then
+            TextBox10.Enabled = True
+            TextBox2.Enabled = True
+            ComboBox4.Enabled = True
             TextBox1.Enabled = False
             TextBox5.Enabled = False
             TextBox7.Enabled = False
@@ -509,6 +516,9 @@ L0:
 
             TextBox7.Enabled = False
             TextBox6.Enabled = False
+            TextBox10.Enabled = True
+            TextBox2.Enabled = True
+            ComboBox4.Enabled = True
         End If
 
         If ComboBox3.Text = "3PLM" Or ComboBox3.Text = "D-Scoring" Then

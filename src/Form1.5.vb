@@ -72,6 +72,7 @@ Partial Public Class form1
             End If
             n = n + 1
             wgaLineString = wgaAul.Split(vbTab)
+            Array.Clear(wgaElement, 2, 4)
 
             ' wgaUb becomes the field count. Two fields give one dimension. Otherwise dimensions
             ' grow from 2 through each non-empty field 3 to 5, limited by the count. With 3 fields
@@ -371,8 +372,8 @@ Partial Public Class form1
                 ToolStripStatusLabel15.Text = ("Processing")
 
                 ToolStripProgressBar3.Minimum = 0
-                ' The maximum is n - 1 because rows are indexed from 0.
-                ToolStripProgressBar3.Maximum = n - 1
+                ' The maximum is n - 1 because rows are indexed from 0, and 0 with no rows.
+                ToolStripProgressBar3.Maximum = Math.Max(0, n - 1)
 
                 For s = 0 To n - 1
                     ' Writes the ID and cells 1 to nDim of each of the first n grid rows, tab
@@ -424,9 +425,9 @@ Partial Public Class form1
         Dim s As Integer
         Dim filePathOut As String
         If toggle_GeneralUse = False Then
-            ' The output goes beside the TextBox4 file, with the same base name and a .wgi
-            ' extension. Nothing is written when toggle_GeneralUse is True.
-            filePathOut = System.IO.Path.GetDirectoryName(TextBox4.Text) & "\" & System.IO.Path.GetFileNameWithoutExtension(TextBox4.Text) & ".wgi"
+            ' The output goes beside the TextBox4 file, with the same base name and a .wgix
+            ' extension, the layout of parlines. Nothing is written when toggle_GeneralUse is True.
+            filePathOut = System.IO.Path.GetDirectoryName(TextBox4.Text) & "\" & System.IO.Path.GetFileNameWithoutExtension(TextBox4.Text) & ".wgix"
 
             FileOpen(22, filePathOut, OpenMode.Output)
 

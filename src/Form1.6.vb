@@ -150,7 +150,12 @@ Partial Public Class form1
         OpenFileDialog7.Filter = "PARSCALE item parameter files (*.par)|*.par|All Files (*.*)|*.*"
         If OpenFileDialog7.ShowDialog() = DialogResult.OK Then
             If OpenFileDialog7.FileName.Length > 0 Then
-                ImportItem(OpenFileDialog7.FileName)
+                Try
+                    ImportItem(OpenFileDialog7.FileName)
+                Catch ex As Exception
+                    FileClose(71)
+                    MessageBox.Show("Incorrect data or format in the line", "ERROR")
+                End Try
             End If
         End If
     End Sub
@@ -180,10 +185,10 @@ Partial Public Class form1
         ' Block sizes come 30 to a line in 5-character fields, with one skipped line between size
         ' lines but none after the last. For example, 45 blocks give two lines holding 30 and 15
         ' sizes.
-        totallines = Int(totalcate / 30) + 1
+        totallines = Int((totalcate - 1) / 30) + 1
         For icate = 1 To totallines
             coldatup = LineInput(71)
-            If icate = Int(totalcate / 30) + 1 Then
+            If icate = totallines Then
                 leftcate = totalcate - 30 * (icate - 1)
             Else
                 leftcate = 30
@@ -191,7 +196,7 @@ Partial Public Class form1
             For k = 1 To leftcate
                 ncate(k + (icate - 1) * 30) = CInt(coldatup.Substring(k * 5 - 5, 5))
             Next
-            If Int(totalcate / 30) + 1 = icate Then
+            If totallines = icate Then
                 Continue For
             End If
             LineInput(71)
@@ -441,10 +446,11 @@ Partial Public Class form1
             Z2 += ((_itema.delta ^ 2) * PJ * (1 - PJ))
             delta_cum += _itema.delta
         Next
-        ' Here the SE is the square root of the delta-weighted sum, and information is its
-        ' reciprocal squared. One item with delta 2 at P = 0.5 gives SE = 1 and information = 1.
+        ' The SE of the weighted proportion is the square root of the delta-weighted sum over the
+        ' total delta, and information is its reciprocal squared. One item with delta 2 at P = 0.5
+        ' gives SE = 0.5 and information = 4.
         Z2 = Z2 ^ (1 / 2)
-        SEemup = Z2
+        SEemup = Z2 / delta_cum
         TIFpart = 1 / SEemup ^ 2
         Return {TIFpart, SEemup}
     End Function
@@ -478,9 +484,11 @@ Partial Public Class form1
         Array.Sort(itemD)
         For j = 0 To leng - 1
             For k = 0 To leng - 1
-                ' Item numbers are matched back to their sorted positions by value.
-                If itemD(k) = itemset(itemsetRow, j + 1) Then
+                ' Item numbers are matched back to their sorted positions by value; equal values
+                ' take the free positions in turn.
+                If itemD(k) = itemset(itemsetRow, j + 1) And itemPos(k) = 0 Then
                     itemPos(k) = itemset(0, j + 1)
+                    Exit For
                 End If
             Next
         Next

@@ -524,8 +524,8 @@ Partial Public Class form1
                     Dim randVal As Single
                     ' Picks uniformly among the top numCandidates positions. Example:
                     ' numCandidates 5 and Rnd() 0.43 give 2.15, position 3. A draw of exactly 0 is
-                    ' mapped to position 1. numCandidates must not exceed scoredItemCount.
-                    randVal = Rnd() * numCandidates
+                    ' mapped to position 1. Fewer scored items narrow the draw to those.
+                    randVal = Rnd() * Math.Min(numCandidates, scoredItemCount)
                     If randVal = 0 Then randVal = 1
 
                     Dim selectedPosition As Integer = Ceiling(randVal)
@@ -784,9 +784,8 @@ RT_3:
 
         j = k
         n = 20
-        ' Example: pMean 0 and pSD 1 give h = 0.4 and 20 points from -4 to 3.6. h depends on pMean
-        ' as well, so other means change the span.
-        h = Math.Abs((pMean - 4 * pSD) / (n / 2))
+        ' Example: pMean 0 and pSD 1 give h = 0.4 and 20 points from -4 to 3.6, around any pMean.
+        h = Math.Abs((4 * pSD) / (n / 2))
 
         For qua_n = 0 To n - 1
             xi = pMean - 4 * pSD + qua_n * h
@@ -909,7 +908,7 @@ RT_3:
         j = k                                        'number of items
         n = 40
         ' Example: pMean 0 and pSD 1 give h = 0.2 and 40 points from -4 to 3.8.
-        h = Math.Abs((pMean - 4 * pSD) / (n / 2))   'distance between quadrature points
+        h = Math.Abs((4 * pSD) / (n / 2))   'distance between quadrature points
 
         For qua_n = 0 To n - 1          'Computing prior prob & abscissa
             xi = pMean - 4 * pSD + qua_n * h     'abscissa

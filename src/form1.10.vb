@@ -71,13 +71,13 @@ Partial Public Class form1
                 PathList(PathList.Count - 1).numStages = 1
             Next 'aModule
 
-            For iStage = 0 To Stages.Count - 1
+            For iStage = 1 To Stages.Count - 1
                 For kModule = 0 To Stages(iStage).moduleList.Count - 1
                     Dim tempItemList = Stages(iStage).moduleList(kModule).itemList
                     ' ToList takes a snapshot before the loop below adds to PathList. Enumerating
                     ' a lazy query over PathList while adding to it would throw
                     ' InvalidOperationException.
-                    Dim tempPathList = (From aPath In PathList Where aPath.moduleList.Count = iStage + 1 Select aPath).ToList
+                    Dim tempPathList = (From aPath In PathList Where aPath.moduleList.Count = iStage Select aPath).ToList
                     For Each aPath In tempPathList
                         Dim tempPathItemList As New List(Of Item)
                         tempPathItemList.AddRange(aPath.itemList)
@@ -89,6 +89,7 @@ Partial Public Class form1
                         PathList.Add(New MSTDPath(tempPathName))
                         PathList(PathList.Count - 1).itemList.AddRange(tempPathItemList)
                         PathList(PathList.Count - 1).moduleList.AddRange(aPath.moduleList)
+                        PathList(PathList.Count - 1).moduleList.Add(Stages(iStage).moduleList(kModule))
                         PathList(PathList.Count - 1).numStages = aPath.numStages + 1
                     Next 'aPath
                 Next 'kModule
@@ -295,7 +296,7 @@ Partial Public Class form1
                             If iModule = 1 Then
                                 iStarting = nExamineesAdmed + 1
                             Else
-                                iStarting = nExamineesAdmed - nExamsThisTime + iExaminee
+                                iStarting = nExamineesAdmed
                             End If
 
                             If RadioButton26.Checked Then nUpToDate = nExamineesAdmed
@@ -337,12 +338,12 @@ Partial Public Class form1
                                     ' tests for 0. SelectModule returning 0 means no eligible
                                     ' module.
                                     If SelectedModule = Nothing Then
-                                        System.Windows.Forms.MessageBox.Show("No eligible module available for " & nExamineesAdmed + iExaminee & "th examinee at " & iModule & "th stage administration. MSTGen stopped processing.")
-                                        TextBox100.AppendText("[" & System.DateTime.Now & "] No eligible module available for " & nExamineesAdmed + iExaminee & "th examinee at " & iModule & "th stage administration. MSTGen stopped processing." & vbCrLf)
-                                        ' Result and usage files are closed before leaving, so
-                                        ' lines already written are kept.
+                                        System.Windows.Forms.MessageBox.Show("No eligible module available for " & nExamineesAdmed & "th examinee at " & iModule & "th stage administration. MSTGen stopped processing.")
+                                        TextBox100.AppendText("[" & System.DateTime.Now & "] No eligible module available for " & nExamineesAdmed & "th examinee at " & iModule & "th stage administration. MSTGen stopped processing." & vbCrLf)
+                                        ' Result, usage, response-matrix and pretest files are
+                                        ' closed before leaving, so lines already written are kept.
                                         FileClose(1)
-                                        FileClose(2)
+                                        FileClose(2, 100, 8)
 
                                         Call ProcessingModeOff()
                                         Exit Sub
@@ -391,7 +392,7 @@ Partial Public Class form1
                                 If nExamineesAdmed = iExaminee Then
                                     original_theta = CSng(ThetaGrid.Rows(iExaminee - 1).Cells(1).Value)
                                 Else
-                                    original_theta = CSng(ThetaGrid.Rows(nExamineesAdmed - nExamsThisTime + iExaminee - 1).Cells(1).Value)
+                                    original_theta = CSng(ThetaGrid.Rows(nExamineesAdmed - 1).Cells(1).Value)
                                 End If
 
                                 If flag = False Then flag = False
@@ -533,7 +534,7 @@ Partial Public Class form1
                         ' second slot it is 100 and iExaminee 1 maps to 51. ThetaGrid rows are
                         ' 0-based, hence the -1 used on grid lookups.
                         outputText = outputText & nExamineesAdmed - nExamsThisTime + iExaminee & vbTab
-                        outputText = outputText & String.Format("{0,6}", Format(ThetaGrid.Rows(nExamineesAdmed - nExamsThisTime + iExaminee - 1).Cells(1).Value, ""), "0.000") & vbTab
+                        outputText = outputText & String.Format("{0,6}", Format(CDbl(ThetaGrid.Rows(nExamineesAdmed - nExamsThisTime + iExaminee - 1).Cells(1).Value), "0.000")) & vbTab
                         outputText = outputText & nItemsProv(iExaminee) & vbTab
 
                         resultPersons.Add(New Person(CStr(nExamineesAdmed - nExamsThisTime + iExaminee), ""))
@@ -719,7 +720,7 @@ Partial Public Class form1
                 ' are labelled by their lower edge. The outermost bins are stretched to the
                 ' observed minimum or maximum true theta when that lies beyond them.
                 If RadioButton121.Checked = True Or RadioButton122.Checked = True Then
-                    For ability_theta As Single = 0 To 1 Step 0.1F
+                    For ability_theta As Single = 0 To 1.05F Step 0.1F
                         Dim lowerTheta As Single = ability_theta
                         Dim upperTheta As Single = CSng(ability_theta + 0.1)
                         If ability_theta <= 0.0 And miDom <= 0 Then lowerTheta = CSng(miDom)
@@ -751,7 +752,7 @@ Partial Public Class form1
                         Dim lowerTheta As Single = ability_theta
                         Dim upperTheta As Single = CSng(ability_theta + 0.5)
                         If ability_theta <= -9.0 And miDom <= -9 Then lowerTheta = CSng(miDom)
-                        If ability_theta >= 9.0 And maxDom >= 9 Then upperTheta = CSng(maxDom)
+                        If ability_theta >= 8.75 And maxDom >= 9 Then upperTheta = CSng(maxDom)
 
                         Dim afterNOE As Integer = (From aExaminee In resultPersons Where aExaminee.theta(0) >= lowerTheta And aExaminee.theta(0) < upperTheta).Count
                         Dim afterBias As Double = CBIAS(resultPersons, 0, lowerTheta, upperTheta)

@@ -224,9 +224,9 @@ Partial Public Class form1
                                 ' No selectable item stops the whole run. No parameters or log are
                                 ' written for this iteration, and later iterations do not run.
                                 If nomItem = 0 Then
-                                    Dim errorMsg As String = "No eligible item available for " & (slot + i) & "th examinee at " & t & "th item administration. MSTGen stopped processing."
+                                    Dim errorMsg As String = "No eligible item available for " & itemSeq_class & "th examinee at " & t & "th item administration. MSTGen stopped processing."
                                     MessageBox.Show(errorMsg)
-                                    TextBox100.AppendText("[" & Date.Now & "] No eligible item available for " & (slot + i) & "th examinee at " & t & "th item administration. MSTGen stopped processing." & "No items available in the content area " & contentArea_CAT & "." & vbCrLf)
+                                    TextBox100.AppendText("[" & Date.Now & "] No eligible item available for " & itemSeq_class & "th examinee at " & t & "th item administration. MSTGen stopped processing." & "No items available in the content area " & contentArea_CAT & "." & vbCrLf)
                                     FileClose(1)
                                     FileClose(2)
                                     Call ProcessingModeOff()
@@ -258,7 +258,7 @@ Partial Public Class form1
                                 If slot = i Then
                                     tmpInitialTheta = ThetaGrid.Rows(i - 1).Cells(1).Value
                                 Else
-                                    tmpInitialTheta = ThetaGrid.Rows(slot - initialSize_class + i - 1).Cells(1).Value
+                                    tmpInitialTheta = ThetaGrid.Rows(itemSeq_class - 1).Cells(1).Value
                                 End If
 
                                 itemResp(1, i, t) = GenResp(nomItem, tmpInitialTheta, updateEst)
@@ -379,12 +379,11 @@ Partial Public Class form1
                     ToolStripProgressBar3.Maximum = n
                     ToolStripProgressBar3.Value = slot
                     Application.DoEvents()
-                    ' Array assignment shares the array rather than copying it, so after this both
-                    ' names refer to the same counts.
-                    nomConstraintCountI = eligibleItemTypeCount
+                    ' A copy, so these counts stay as of this slot while the live ones grow.
+                    nomConstraintCountI = eligibleItemTypeCount.Clone()
                 Next ' end of slot per day
 
-                nomConstraintCountII = eligibleItemTypeCount
+                nomConstraintCountII = eligibleItemTypeCount.Clone()
             End While 'end of examinees'
 
             Dim noItemExceedTargetExp As Integer = 0
@@ -419,9 +418,9 @@ Partial Public Class form1
                     Next
                     totalDiffExpII += nItemExceedTargetExp
                     noItemExceedTargetExp += nItemExceedTargetExp
-                    ' Average excess relative to the target over the items that exceeded it. The
-                    ' divisor is zero when no item did.
-                    totalDiffExp = totalDiffExp / (nItemExceedTargetExp * (n * targetExp))
+                    ' Average excess relative to the target over the items that exceeded it; 0 when
+                    ' no item did.
+                    If nItemExceedTargetExp > 0 Then totalDiffExp = totalDiffExp / (nItemExceedTargetExp * (n * targetExp))
 
                     TextBox100.AppendText("[" & Date.Now & "] After iteration " & iteration & ", " & nItemExceedTargetExp & " items exceeded the target exposure by " & Format(totalDiffExp * 100, "0") & "% in average). Maximum observed exposure rate was " & Format(maxObservedExpRate, "0.000") & " (Item " & itemID_maxExpRate & ")." & vbCrLf)
 

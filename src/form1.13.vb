@@ -821,6 +821,7 @@ Partial Public Class form1
 
 
             Catch
+                FileClose(161)
 
                 TextBox100.AppendText("[" & Now & "] MSTGen detected abnormalities in the module file, '" & OpenFileDialog14.FileName & "'." & vbNewLine)
 

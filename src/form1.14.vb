@@ -78,8 +78,12 @@ Partial Public Class form1
         If (OpenFileDialog16.ShowDialog() = DialogResult.OK) Then
             If OpenFileDialog16.FileName.Length > 0 Then
                 ProcessingModeOn()
-                ReadInStageFile(OpenFileDialog16.FileName)
-                TextBox100.AppendText("[" & Date.Now & "] Stage data file, " & "'" & OpenFileDialog16.FileName & "' has been loaded." & vbNewLine)
+                Try
+                    ReadInStageFile(OpenFileDialog16.FileName)
+                    TextBox100.AppendText("[" & Date.Now & "] Stage data file, " & "'" & OpenFileDialog16.FileName & "' has been loaded." & vbNewLine)
+                Catch
+                    TextBox100.AppendText("[" & Date.Now & "] MSTGen detected abnormalities in the stage data file, '" & OpenFileDialog16.FileName & "'." & vbNewLine)
+                End Try
                 ProcessingModeOff()
             End If
         End If
@@ -322,7 +326,11 @@ Partial Public Class form1
     End Sub
 
     Private Sub Button15_Click(sender As Object, e As EventArgs) Handles Button15.Click
-        UpdateStages4MSTS()
+        Try
+            UpdateStages4MSTS()
+        Catch ex As Exception
+            MessageBox.Show("MSTGen found errors in the stage structure (and/or in the target TIFs). Please check the inputs. Process aborted.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
     End Sub
 
     'Form overrides dispose to clean up the component list.

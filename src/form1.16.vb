@@ -101,8 +101,9 @@ Partial Public Class form1
                         End If
                 End Select
             Catch ex As Exception
-                ' readinability leaves its number 1 open when a line of its file fails.
-                FileClose(1)
+                ' readinability and ReadInModuleFile leave their numbers 1 and 161 open when a
+                ' line of their file fails.
+                FileClose(1, 161)
                 syntaxError = True
             End Try
         Loop

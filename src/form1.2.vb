@@ -120,8 +120,14 @@ Partial Public Class form1
         If RadioButton122.Checked Then moduleSelectionCriterion = 5
 
         If RadioButton62.Checked Then
-            Call UpdateStages4MSTS()
-            nIteration4MSTS = TextBox623.Text
+            Try
+                Call UpdateStages4MSTS()
+                nIteration4MSTS = TextBox623.Text
+            Catch ex As Exception
+                getVariableError = True
+                MessageBox.Show("Invalid input for the stage structure or the number of iterations. Process aborted.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End Try
         End If
 
         'Update Item Bank After Each Replication
@@ -204,8 +210,8 @@ Partial Public Class form1
                 pSD = 1
                 pMean = TextBox43.Text
                 pSD = TextBox44.Text
-                lowerFence = TextBox43.Text
-                upperFence = TextBox44.Text
+                lowerFence = pMean - 3.5 * pSD
+                upperFence = pMean + 3.5 * pSD
             Catch ex As Exception
                 getVariableError = True
                 MessageBox.Show("Invalid input for the posterior mean/SD. Process aborted.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -486,7 +492,7 @@ Partial Public Class form1
         For i = 1 To m
             itemID(i) = i
             Itempool_DIF.Add(New Item(itemID(i), cont(i), model(i), D, Format(dif_a(i, 1), "#0.000"), Format(dif_b(i, 1), "#0.000"), Format(dif_c(i, 1), "#0.000"), "", -99, ""))
-            Itempool_DIF(i - 1).delta = delta(i)
+            Itempool_DIF(i - 1).delta = dif_delta(i)
         Next
 
         TextBox100.AppendText("[" & Date.Now & "] " & "DIF/drift item data file, " & "'" & wgi & "'" & " has been loaded." & vbCrLf)

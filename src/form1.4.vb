@@ -19,7 +19,8 @@ Partial Public Class form1
         If CheckBox2.Checked = False Then
 
             Try
-                m = CInt(TextBox_m.Text)
+                ' m itself changes only when the arrays are sized for it below.
+                m0 = CInt(TextBox_m.Text)
             Catch ex As Exception When Err.Number = 13
                 MessageBox.Show("Please specify the number of items first", "Error")
                 Exit Sub
@@ -52,6 +53,7 @@ Partial Public Class form1
                 ' All per-item arrays run 0..m, with items at 1..m and index 0 unused. The second
                 ' dimension of a, b and c holds at most 10 values per item, which bounds how many
                 ' categories or thresholds the later loops can read.
+                m = m0
                 ReDim parlines(0 To m)
                 ReDim cate(0 To m)
                 ReDim model(0 To m)
@@ -454,9 +456,10 @@ Partial Public Class form1
             ToolStripProgressBar3.Value = 0
         End If
 
-        ' This loop runs whether or not CheckBox2 is checked. Only the first a, b and c of each
-        ' item reach the pool, as strings rounded to three decimals.
-        For jj = 1 To m
+        ' This loop runs whether or not CheckBox2 is checked, for the items not yet in the pool:
+        ' all m after a new set, none when appending. Only the first a, b and c of each item
+        ' reach the pool, as strings rounded to three decimals.
+        For jj = Itempool.Count + 1 To m
             Itempool.Add(New Item(itemID(jj), cont(jj), model(jj), D, Format(a(jj, 1), "#0.000"), Format(b(jj, 1), "#0.000"), Format(c(jj, 1), "#0.000"), 1, -99, ""))
         Next
 
@@ -472,6 +475,14 @@ Partial Public Class form1
                 m0 = CInt(TextBox_m.Text)
             Catch ex As Exception When Err.Number = 13
                 MessageBox.Show("Please specify the number of items first", "Error")
+                Exit Sub
+            End Try
+
+            Try
+                ' Parsed only to stop early on non-integer text, as for a new set.
+                Dim i0 As Integer = CInt(TextBox13.Text)
+            Catch ex As Exception When Err.Number = 13
+                MessageBox.Show("The content ID must be an integer between 1 and 999", "Error")
                 Exit Sub
             End Try
 
@@ -705,7 +716,7 @@ Partial Public Class form1
                     Next
                 End If
             End If
-            For j = 1 To m
+            For j = 1 To m + m0
                 If model(j) = "1PLM" Or model(j) = "2PLM" Or model(j) = "3PLM" Then
                     difabc(0, j) = a(j, 1)
                     difabc(1, j) = b(j, 1)
@@ -740,7 +751,7 @@ Partial Public Class form1
                 Next
             End If
 
-            If ComboBox3.Text = "3PLM" Then
+            If ComboBox3.Text = "3PLM" Or ComboBox3.Text.ToUpper = "D-SCORING" Then
                 For j = 1 + m To m + m0
                     itemID(j) = j
                     cont(j) = CInt(TextBox13.Text)

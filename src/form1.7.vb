@@ -129,7 +129,7 @@ Partial Public Class form1
                     ' The very first item of the test has no history, so any content area is
                     ' accepted.
                     If previous + module1 = 1 Then
-                        thisScript = selectedContentID
+                        thisScript = CInt(contentPercent(0, (selectedContentID)))
                         lock = vbTrue
                     Else
                         proportion = counter(selectedContentID) / (previous + module1)
@@ -156,8 +156,8 @@ Partial Public Class form1
                 ' Keeps the index within 1 to m.
                 If selectedItem > m Then selectedItem = m
                 ' This needs an unadministered item for every script slot, or the loop never ends.
-                ' Method 1 skips the content match.
-                If itemAdministered(i, selectedItem) = vbFalse And (contentBalancingMethod = 1 Or (cont(selectedItem) = contentBalancingScript(a))) Then
+                ' Method 1 skips the content match. An item already in the module is drawn again.
+                If itemAdministered(i, selectedItem) = vbFalse And Not nextModule.Contains(CStr(selectedItem)) And (contentBalancingMethod = 1 Or (cont(selectedItem) = contentBalancingScript(a))) Then
                     nextModule(a) = selectedItem
                     lock = vbTrue
                 End If
@@ -234,8 +234,8 @@ Partial Public Class form1
                 BestNIteration += 1
             End If
 
-            'minimum error reached
-            If Me.CheckBox10.Checked = vbTrue And CountNumberOfIntervalSatisfyingTIFConstraint = targetTIFIntervals Then iteration = nIteration4MSTS + 1
+            'minimum error reached, by the module just kept
+            If Me.CheckBox10.Checked = vbTrue And CountNumberOfIntervalSatisfyingTIFConstraint = targetTIFIntervals And currentMSE = candidateMSE Then iteration = nIteration4MSTS + 1
         Next
 
         nextModule(0) = CStr(nIteration)

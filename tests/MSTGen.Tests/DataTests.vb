@@ -4,6 +4,8 @@ Public Class DataTests
         WithForm(
             Sub(f)
                 Assert.Equal({"Error"}, Dialogs(Sub() f.Button5.PerformClick()))
+                f.TextBox_n.Text = "99999999999"
+                Assert.Equal({"ERROR"}, Dialogs(Sub() f.Button5.PerformClick()))
                 f.TextBox_n.Text = "400" : f.TextBox9.Text = "1" : f.TextBox8.Text = "0.5"
                 f.Button5.PerformClick()
                 Assert.Equal(400, f.Persons.Count)
@@ -34,6 +36,19 @@ Public Class DataTests
                 Assert.Equal(40, f.Itempool.Count)
                 Assert.All(Enumerable.Range(1, 40), Sub(i) Assert.InRange(f.a(i, 1), 0.5, 1.5))
                 Assert.StartsWith("a: Mean=", f.Label37.Text)
+
+                f.TextBox_m.Text = "60" : f.TextBox13.Text = "x"
+                Assert.Equal({"Error"}, Dialogs(Sub() f.Button3.PerformClick()))
+                Assert.Equal(40, f.m)
+                ' Appending keeps the 40 items and adds 5, each once.
+                f.CheckBox2.Checked = True : f.TextBox_m.Text = "5"
+                Assert.Equal({"Error"}, Dialogs(Sub() f.Button3.PerformClick()))
+                Assert.True(f.TabControl1.Enabled)
+                f.TextBox13.Text = "2"
+                f.Button3.PerformClick()
+                Assert.Equal(45, f.Itempool.Count)
+                Assert.StartsWith("45" & vbTab & "2" & vbTab & "3PLM", CStr(f.ItemBox.Items(44)))
+                Assert.Equal({f.a(45, 1), f.b(45, 1), f.c(45, 1)}, {f.difabc(0, 45), f.difabc(1, 45), f.difabc(2, 45)})
             End Sub)
     End Sub
 
@@ -54,10 +69,13 @@ Public Class DataTests
     Sub ExamineesSaveAndOpen()
         WithForm(
             Sub(f)
-                f.TextBox_n.Text = "12" : f.TextBox9.Text = "0" : f.TextBox8.Text = "1"
-                f.Button5.PerformClick()
                 Dim target = TempFile("examinees.wge")
                 If File.Exists(target) Then File.Delete(target)
+                Dialogs(Sub() f.ToolStripMenuItem10.PerformClick(), FileAnswer(target))
+                Assert.Empty(File.ReadAllLines(target))
+                File.Delete(target)
+                f.TextBox_n.Text = "12" : f.TextBox9.Text = "0" : f.TextBox8.Text = "1"
+                f.Button5.PerformClick()
                 Dialogs(Sub() f.ToolStripMenuItem10.PerformClick(), FileAnswer(target))
                 Dim saved = File.ReadAllLines(target)
                 Assert.Equal(12, saved.Length)
@@ -130,6 +148,13 @@ Public Class DataTests
                 Assert.Equal({"ITEM0001" & vbTab & "3PLM" & vbTab & "2" & vbTab & "1.200" & vbTab & "-0.500" & vbTab & "0.150" & vbTab,
                               "ITEM0002" & vbTab & "3PLM" & vbTab & "2" & vbTab & "0.900" & vbTab & "1.000" & vbTab & "0.000" & vbTab},
                              f.ItemBox.Items.Cast(Of String).ToArray)
+
+                ' 30 blocks fill one size line exactly.
+                Dim blocks = {"PARSCALE", "", "        " & "   30" & "   30" & "    1", String.Concat(Enumerable.Repeat("    1", 30)), ""}.Concat(
+                    Enumerable.Range(1, 30).SelectMany(Function(i) {"ITEM" & Format(i, "0000") & "    2" & "    " & "     1.000" & Space(10) & "     0.500" & Space(10) & "     0.200", "", ""}))
+                Dialogs(Sub() f.ToolStripMenuItem2.PerformClick(), FileAnswer(TempFile("blocks.par", String.Join(vbCrLf, blocks) & vbCrLf)))
+                Assert.Equal(30, f.ItemBox.Items.Count)
+                Assert.StartsWith("ITEM0030" & vbTab & "3PLM", CStr(f.ItemBox.Items(29)))
             End Sub)
     End Sub
 End Class

@@ -23,6 +23,9 @@ Public Class EstimationTests
                 Dim allRight = {1, 1, 1, 1, 1}
                 Assert.True(Estimate(f, "MAP", allRight) < Estimate(f, "MLE", allRight))
                 Assert.InRange(Estimate(f, "EAP", allRight), 0.5, 4)
+                ' The quadrature grid spans four SDs on each side of any prior mean.
+                f.pMean = 2
+                Assert.InRange(Estimate(f, "EAP", allRight), 2, 6)
             End Sub)
     End Sub
 End Class

@@ -59,6 +59,11 @@ Public Class RunTests
                         Assert.All(Column(rows, 3), Sub(est) Assert.InRange(est, -11, 11))
                     Next
                 Next
+                ' MLEF's fences stand 3.5 prior SDs around the prior mean, not at the mean and SD.
+                f.RadioButton46.Checked = True : f.RadioButton11.Checked = True
+                f.ThetaGrid.Rows(0).Cells(1).Value = "6" : f.ThetaGrid.Rows(1).Cells(1).Value = "-6"
+                Dim fenced = Column(Run(f), 3)
+                Assert.True(fenced(0) > 2.5 And fenced(1) < -2.5)
                 Invoke(f, "ReadInItem", TempFile("each-d.wgix", DBank(25)))
                 Invoke(f, "ReadInModuleFile", TempFile("each.mgm", ThreeStages))
                 For Each selection In {f.RadioButton121, f.RadioButton122}
@@ -105,8 +110,11 @@ Public Class RunTests
                         ' The hardest path takes modules 1, 3 (items 21-25) and 5 (items 16-20).
                         Dim total = If(hardest, Enumerable.Range(11, 5).Concat(Enumerable.Range(16, 10)).Sum(delta), items.Sum(delta))
                         Assert.Equal(score / total, CDbl(r(3)), 2)
+                        ' The SEE of a weighted proportion shrinks with the total delta.
+                        Assert.InRange(CDbl(r(4)), 0, 0.5 * Math.Sqrt(items.Sum(Function(item) delta(item) ^ 2)) / items.Sum(delta) + 0.001)
                     Next
                 Next
+                Assert.Equal({"1", "1,2", "1,3", "1,2,4", "1,3,4", "1,2,5", "1,3,5"}, f.PathList.Select(Function(aPath) aPath.pathName))
             End Sub)
     End Sub
 
@@ -123,6 +131,8 @@ Public Class RunTests
                     Dim items = r(8).Split(","c)
                     Assert.Empty(items.Take(4).Intersect(items.Skip(4)))
                 Next
+                f.TextBox623.Text = "1"
+                Assert.All(Run(f), Sub(r) Assert.Equal(8, r(8).Split(","c).Distinct.Count))
             End Sub)
     End Sub
 
@@ -141,6 +151,15 @@ Public Class RunTests
                 Assert.True(f.RadioButton32.Checked)
                 For Each r In Run(f)
                     Assert.All(r(8).Split(","c), Sub(item) Assert.Equal(0, CInt(item) Mod 2))
+                Next
+                ' Weights listed for area 2, then area 1: the first item takes an area code as well,
+                ' so the first two items of each test take different areas.
+                Reveal(f.Button6)
+                Dialogs(Sub() f.Button6.PerformClick(), FileAnswer(TempFile("weights.scc", "weight" & vbCrLf & "2" & vbTab & "1" & vbCrLf & "1" & vbTab & "1" & vbCrLf & ";" & vbCrLf)))
+                Assert.True(f.RadioButton33.Checked)
+                For Each r In Run(f)
+                    Dim areas = r(8).Split(","c).Take(2).Select(Function(item) 1 + CInt(item) Mod 2).ToArray
+                    Assert.NotEqual(areas(0), areas(1))
                 Next
             End Sub)
     End Sub
@@ -219,6 +238,25 @@ Public Class RunTests
     End Sub
 
     <Fact>
+    Sub TimeSlotsKeepEachExamineesThetaAndDifGroup()
+        WithForm(
+            Sub(f)
+                Prepare(f, 40, Bank(25), ThreeStages, "slots")
+                For k = 0 To 39
+                    f.ThetaGrid.Rows(k).Cells(1).Value = If(k < 10, "-3", "3")
+                Next
+                f.RadioButton11.Checked = True : f.CheckBox91.Checked = True : f.TextBox61.Text = "10"
+                Dim plain = Run(f).Select(Function(r) r(7)).ToArray
+                Assert.All(plain.Skip(10), Sub(answers) Assert.True(answers.Count(Function(ch) ch = "1"c) >= 8))
+                ' With DIF for the first 20 only, examinees 21-40 answer at every stage as without it.
+                Reveal(f.Button9)
+                Dialogs(Sub() f.Button9.PerformClick(), FileAnswer(TempFile("slots-dif.wgix", Bank(25).Replace(vbTab & "0.100", vbTab & "0.999"))))
+                f.CheckBox4.Checked = True : f.CheckBox401.Checked = True : f.TextBox401.Text = "20"
+                Assert.Equal(plain.Skip(20), Run(f).Skip(20).Select(Function(r) r(7)))
+            End Sub)
+    End Sub
+
+    <Fact>
     Sub InitialThetasComeFromTheFile()
         WithForm(
             Sub(f)
@@ -260,6 +298,11 @@ Public Class RunTests
                 Assert.Equal({""}, Dialogs(Sub() f.Button1.PerformClick()))
                 Assert.True(f.Button1.Enabled)
                 f.TextBox4.Text = right
+                Invoke(f, "ReadInModuleFile", TempFile("retry-none.mgm", "1:1" & vbCrLf & "2:0" & vbCrLf & "MI" & vbCrLf & "1:1,2,3,4,5" & vbCrLf & "0:6,7,8,9,10" & vbCrLf))
+                f.CheckBox96.Checked = True
+                Assert.Equal({""}, Dialogs(Sub() f.Button1.PerformClick()))
+                Assert.Contains("No eligible module available for 1th examinee at 2th stage", f.TextBox100.Text)
+                Invoke(f, "ReadInModuleFile", TempFile("retry.mgm", ThreeStages))
                 Assert.Equal(15, Run(f).Count)
             End Sub)
     End Sub

@@ -23,6 +23,9 @@ Public Class StructureTests
             Sub(f)
                 f.TabControl1.SelectedIndex = 1
                 f.RadioButton62.Checked = True
+                Assert.Equal({"Error"}, Dialogs(Sub() f.Button15.PerformClick()))
+                Dialogs(Sub() f.Button16.PerformClick(), FileAnswer(TempFile("bad.mgt", "1:4" & vbCrLf & "no targets" & vbCrLf)))
+                Assert.Contains("abnormalities in the stage data file", f.TextBox100.Text)
                 Dialogs(Sub() f.Button16.PerformClick(), FileAnswer(TempFile("targets.mgt", "1:4" & vbCrLf & "2:6" & vbCrLf & "(-1,1,3)" & vbCrLf & "1:2,3,2" & vbCrLf & "2:3,4.5,3" & vbCrLf)))
                 Assert.Contains("Total # of Stages: 2", f.TextBox26.Text)
                 Assert.Equal({4, 6}, {f.moduleSize(1), f.moduleSize(2)})
