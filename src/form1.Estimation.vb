@@ -4,8 +4,7 @@ Partial Public Class form1
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Returns the item number (1 to m) for position j of examinee i's test, or -99999. With no As
-    ''' clause the result is an Object.
+    ''' Returns the item number (1 to m) for position j of examinee i's test, or -99999.
     ''' </summary>
     Private Function SelectItem(ByVal i As Integer, ByVal j As Integer, ByVal currentContent As Integer, ByVal theta As Single, ByVal itemAdministered(,) As Boolean, ByVal itemExp() As Integer, ByVal admin(,,) As Integer, ByVal examineeCount As Integer)
 

@@ -5,10 +5,6 @@ Imports Microsoft.Win32
 Partial Public Class form1
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' Parameters without types are Object, so indexing them is late-bound and needs Option Strict
-    ''' Off.
-    ''' </summary>
     Private Sub DetermineItemsForPocket1(admin, ByRef IP, ByVal i, ByVal j, ByVal trueTheta, ByRef IP_turnover)
         ' TextBox11 is read on every call, and text that does not convert to Integer throws here.
         Dim IP_min As Integer = TextBox11.Text

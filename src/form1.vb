@@ -17,10 +17,6 @@ Partial Public Class form1
     Public m As Integer
     Public maxPDF As Integer
     Public preM As Integer
-    ''' <summary>
-    ''' All three names take the trailing As Integer. Moving a name out of this list without giving
-    ''' it its own As clause would change its type.
-    ''' </summary>
     Private category, rep, r As Integer
     Public D As Single
     '# of item responses by score
@@ -38,101 +34,43 @@ Partial Public Class form1
     '*********************************
     Dim thetalines As Object
     Dim resline As Object
-    ''' <summary>
-    ''' Dim at class level declares a Private field, the same as the Private keyword. This applies
-    ''' to every Dim field in this class.
-    ''' </summary>
     Dim inputfilename As String
     'for timer
     Dim time_elapsed As TimeSpan
-    ''' <summary>
-    ''' Subtracting one DateTime from another gives the TimeSpan type held by time_elapsed. If the
-    ''' local clock changes between readings, the difference reflects that change too.
-    ''' </summary>
     Dim time_started As DateTime
     Dim time_now As DateTime
-    ''' <summary>
-    ''' timetemp is Integer, so any time value stored in it loses its fractional part.
-    ''' </summary>
     Dim timetemp As Integer
 
     'for DIF
-    ''' <summary>
-    ''' All eight names on this line are String. As class fields they start as Nothing, not as an
-    ''' empty string, so code that reads one before it is set gets Nothing.
-    ''' </summary>
     Dim filenames, fullfilename, filename, batchfile, extension, ofilename, filenamenow, ext As String
-    ''' <summary>
-    ''' Boolean class fields start as False until assigned. The same holds for getVariableError.
-    ''' </summary>
     Private toggle_GeneralUse As Boolean
     Private meanX As Single
     'variables used for CMM Monte Carlo simulation
     Public numInterval_CMM As Integer
-    ''' <summary>
-    ''' Both bounds are Single. Visual Basic ignores case, so these names differ from the LBound and
-    ''' UBound functions only by their suffix.
-    ''' </summary>
     Public lBound_CMM, uBound_CMM As Single
     ' For exposure control
-    ''' <summary>
-    ''' These four selection and control settings are plain Integer codes with no enumeration. Any
-    ''' code value is accepted at compile time.
-    ''' </summary>
     Public itemSelectionMethod, numCandidates, exposureControlMethod, itemUseUpdateType As Integer
-    ''' <summary>
-    ''' retireCriterion is Single, so it can carry a fractional threshold.
-    ''' </summary>
     Public retireCriterion As Single
     Public contentBalancingMethod As Integer
-    ''' <summary>
-    ''' All three values are Single and start at 0 until assigned.
-    ''' </summary>
     Public initialTheta, initialThetaLower, initialThetaUpper As Single
     Public estimationMethod As Integer
     Public pMean, pSD As Single
-    ''' <summary>
-    ''' The upper bound is listed before the lower one. The declaration order carries no meaning and
-    ''' both are Single.
-    ''' </summary>
     Public thetaUpperBound, thetaLowerBound As Single
     Public estimateJump As Single
-    ''' <summary>
-    ''' All six lengths are Integer and start at 0 as class fields. A value that has never been set
-    ''' reads as zero, not as unset.
-    ''' </summary>
     Public estimateJumpEnd, fixedLength, minLength, maxLength, projectedLength, preLength As Integer
-    ''' <summary>
-    ''' Both values are Single and start at 0.
-    ''' </summary>
     Public maxSEE, currentSE As Single
     Public numLastItems As Integer
     Public limitForThetaChange As Single
-    ''' <summary>
-    ''' These counts are Integer, whose maximum is 2,147,483,647. A product of such counts that
-    ''' exceeds it raises an OverflowException rather than wrapping.
-    ''' </summary>
     Public nPerSlot, numSlotPerDay, numReps As Integer
     Public getVariableError As Boolean
-    ''' <summary>
-    ''' This Integer starts at 0, so a count that has never been updated reads as zero.
-    ''' </summary>
     Public nUpToDate As Integer
     Public nStrata As Integer
     Public c_KLI As Single
 
     'Used for adaptive MST
     Dim nModule, nStage As Integer
-    ''' <summary>
-    ''' The outer list is Nothing until created with New, and each inner list must also be created
-    ''' before it is added to. Otherwise the first Add call on it raises a NullReferenceException.
-    ''' </summary>
     Dim module_item As List(Of List(Of Integer))
     Dim moduleSelectionCriterion, targetTIFIntervals As Integer
-    ''' <summary>
-    ''' Both bounds are Single and are declared independently. Nothing here enforces that the lower
-    ''' bound is below the upper bound.
-    ''' </summary>
     Dim targetTIFLowerBound, targetTIFUpperBound As Single
     Dim nIteration4MSTS As Integer
 
