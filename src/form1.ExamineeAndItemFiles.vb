@@ -31,7 +31,7 @@ Partial Public Class form1
         Dim wgaLineString() As System.String
 
         Dim wgaElement(5) As String
-        Dim wgaAul As System.String
+        Dim wgaLine As System.String
         Dim wgaUb As System.Int32
         Dim k As Integer
 
@@ -64,14 +64,14 @@ Partial Public Class form1
 
         Do While Not EOF(1)
 
-            wgaAul = LineInput(1)
+            wgaLine = LineInput(1)
 
             ' Reading stops at the first blank line, and n counts only the lines before it.
-            If wgaAul = "" Then 'if line is blank, exit the file reading loop
+            If wgaLine = "" Then 'if line is blank, exit the file reading loop
                 Exit Do
             End If
             n = n + 1
-            wgaLineString = wgaAul.Split(vbTab)
+            wgaLineString = wgaLine.Split(vbTab)
             Array.Clear(wgaElement, 2, 4)
 
             ' wgaUb becomes the field count. Two fields give one dimension. Otherwise dimensions

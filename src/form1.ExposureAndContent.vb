@@ -20,7 +20,7 @@ Partial Public Class form1
         ' Examinees per theta interval, taken from the initial theta in ThetaGrid column 1. It is
         ' counted once because those thetas do not change between iterations, and the interval
         ' exposure rates are measured against it.
-        Dim tmp_count(numInterval_CMM) As Integer
+        Dim nExamineesInInterval(numInterval_CMM) As Integer
         For i = 1 To m
             If RadioButton25.Checked = True Then
                 For t = 1 To numInterval_CMM
@@ -46,7 +46,7 @@ Partial Public Class form1
                         targetInterval = j
                     End If
                 Next
-                tmp_count(targetInterval) += 1
+                nExamineesInInterval(targetInterval) += 1
             Next
         End If
 
@@ -76,11 +76,11 @@ Partial Public Class form1
             ToolStripStatusLabel8.Image = My.Resources.blue_clock
 
             ' Declared inside the iteration loop, so every iteration counts usage from zero.
-            Dim eligibleItemTypeCount(m) As Integer
-            Dim nomConstraintCountI(m) As Integer
-            Dim nomConstraintCountII(m) As Integer
-            Dim maxConstraintCountII(m) As Integer
-            Dim nomInterPos_CMM_item(m, numInterval_CMM) As Single
+            Dim nAdm(m) As Integer
+            Dim nAct(m) As Integer
+            Dim nDayAdm(m) As Integer
+            Dim lastAdmDay(m) As Integer
+            Dim nAdm_CMM(m, numInterval_CMM) As Single
             If itemSelectionMethod = 2 Then
                 StratifyItems()
             End If
@@ -93,7 +93,7 @@ Partial Public Class form1
             Dim tifTrue(,) As Single
             Dim tifEst(,) As Single
 
-            Dim challengedMode(,) As Boolean
+            Dim itemAdmed(,) As Boolean
             Dim testEndLength() As Integer
 
             ' Zero examinees per slot means one slot holding everyone, and zero slots per day
@@ -147,7 +147,7 @@ Partial Public Class form1
                     ReDim itemResp(1, nPerSlot, startingLength_class)
                     ReDim thetaEst(nPerSlot, startingLength_class), seeEst(nPerSlot, startingLength_class), seeTrue(nPerSlot, startingLength_class), tifTrue(nPerSlot, startingLength_class), tifEst(nPerSlot, startingLength_class)
                     ' Reset for each slot, since examinee numbers i restart at 1 in every slot.
-                    ReDim challengedMode(nPerSlot, m)
+                    ReDim itemAdmed(nPerSlot, m)
                     ReDim testEndLength(nPerSlot)
                     testEndLength.Initialize()
 
@@ -177,7 +177,7 @@ Partial Public Class form1
                                 itemSeq_class = slot - initialSize_class + i
                             End If
 
-                            Dim contentArea_CAT As Integer = DetermineContentArea(challengedMode, i, t)
+                            Dim contentArea_CAT As Integer = DetermineContentArea(itemAdmed, i, t)
 
                             If RadioButton26.Checked = True Then nUpToDate = slot
 
@@ -208,22 +208,22 @@ Partial Public Class form1
                                     currentSE = 1.0#
                                 End If
 
-                                Dim nomItem As Integer
+                                Dim selectedItem As Integer
 
                                 ' The same option as the refresh points above picks which counts
                                 ' are passed: live counts, counts as of the last slot, or counts
                                 ' as of the last day.
                                 If RadioButton26.Checked = True Then
-                                    nomItem = SelectItem(i, t, contentArea_CAT, thetaEst(i, t - 1), challengedMode, eligibleItemTypeCount, itemResp, slot)
+                                    selectedItem = SelectItem(i, t, contentArea_CAT, thetaEst(i, t - 1), itemAdmed, nAdm, itemResp, slot)
                                 ElseIf RadioButton27.Checked = True Then
-                                    nomItem = SelectItem(i, t, contentArea_CAT, thetaEst(i, t - 1), challengedMode, nomConstraintCountI, itemResp, slot)
+                                    selectedItem = SelectItem(i, t, contentArea_CAT, thetaEst(i, t - 1), itemAdmed, nAct, itemResp, slot)
                                 ElseIf RadioButton28.Checked = True Then
-                                    nomItem = SelectItem(i, t, contentArea_CAT, thetaEst(i, t - 1), challengedMode, nomConstraintCountII, itemResp, slot)
+                                    selectedItem = SelectItem(i, t, contentArea_CAT, thetaEst(i, t - 1), itemAdmed, nDayAdm, itemResp, slot)
                                 End If
 
                                 ' No selectable item stops the whole run. No parameters or log are
                                 ' written for this iteration, and later iterations do not run.
-                                If nomItem = 0 Then
+                                If selectedItem = 0 Then
                                     Dim errorMsg As String = "No eligible item available for " & itemSeq_class & "th examinee at " & t & "th item administration. MSTGen stopped processing."
                                     MessageBox.Show(errorMsg)
                                     TextBox100.AppendText("[" & Date.Now & "] No eligible item available for " & itemSeq_class & "th examinee at " & t & "th item administration. MSTGen stopped processing." & "No items available in the content area " & contentArea_CAT & "." & vbCrLf)
@@ -233,16 +233,16 @@ Partial Public Class form1
                                     Exit Sub
                                 End If
 
-                                challengedMode(i, nomItem) = True
-                                eligibleItemTypeCount(nomItem) += 1
+                                itemAdmed(i, selectedItem) = True
+                                nAdm(selectedItem) += 1
                                 ' retireCriterion 0 turns this off. Otherwise the day on which an
                                 ' item reaches that many uses is recorded.
-                                If retireCriterion <> 0 And retireCriterion <= eligibleItemTypeCount(nomItem) Then
-                                    maxConstraintCountII(nomItem) = day
+                                If retireCriterion <> 0 And retireCriterion <= nAdm(selectedItem) Then
+                                    lastAdmDay(selectedItem) = day
                                 End If
 
-                                itemResp(0, i, t) = nomItem ' nomItem: item # of the selected item. 'i' examinee id.
-                                Dim tmpInitialTheta As Single = -999999
+                                itemResp(0, i, t) = selectedItem ' 'i' examinee id.
+                                Dim original_theta As Single = -999999
                                 Dim updateEst As Boolean = False
 
                                 ' With CheckBox401 on, only examinees whose overall number is at
@@ -256,26 +256,26 @@ Partial Public Class form1
                                 End If
 
                                 If slot = i Then
-                                    tmpInitialTheta = ThetaGrid.Rows(i - 1).Cells(1).Value
+                                    original_theta = ThetaGrid.Rows(i - 1).Cells(1).Value
                                 Else
-                                    tmpInitialTheta = ThetaGrid.Rows(itemSeq_class - 1).Cells(1).Value
+                                    original_theta = ThetaGrid.Rows(itemSeq_class - 1).Cells(1).Value
                                 End If
 
-                                itemResp(1, i, t) = GenResp(nomItem, tmpInitialTheta, updateEst)
+                                itemResp(1, i, t) = GenResp(selectedItem, original_theta, updateEst)
 
-                                ' Classified by true theta with the same rule as tmp_count, so the
+                                ' Classified by true theta with the same rule as nExamineesInInterval, so the
                                 ' per-interval counts and their denominators match.
                                 If exposureControlMethod = 4 Then
                                     Dim targetInterval As Integer = -99999
                                     Dim intervalWidth As Single = (uBound_CMM - lBound_CMM) / numInterval_CMM
-                                    If tmpInitialTheta < lBound_CMM Then targetInterval = 1
-                                    If tmpInitialTheta >= uBound_CMM Then targetInterval = numInterval_CMM
+                                    If original_theta < lBound_CMM Then targetInterval = 1
+                                    If original_theta >= uBound_CMM Then targetInterval = numInterval_CMM
                                     For j = 1 To numInterval_CMM
-                                        If (lBound_CMM + intervalWidth * (j - 1)) <= tmpInitialTheta And tmpInitialTheta < (lBound_CMM + intervalWidth * j) Then
+                                        If (lBound_CMM + intervalWidth * (j - 1)) <= original_theta And original_theta < (lBound_CMM + intervalWidth * j) Then
                                             targetInterval = j
                                         End If
                                     Next
-                                    nomInterPos_CMM_item(nomItem, targetInterval) += 1
+                                    nAdm_CMM(selectedItem, targetInterval) += 1
                                 End If
 
                                 Dim theta As Single = -999999
@@ -316,7 +316,7 @@ Partial Public Class form1
                                 ' The same values at true theta, kept only when CheckBox95 is
                                 ' checked.
                                 If CheckBox95.Checked = True Then
-                                    Dim seeII() As Single = ComputeTIF_SEE(itemResp, i, t, tmpInitialTheta)
+                                    Dim seeII() As Single = ComputeTIF_SEE(itemResp, i, t, original_theta)
                                     tifTrue(i, t) = seeII(0)
                                     seeTrue(i, t) = seeII(1)
                                 End If
@@ -326,22 +326,22 @@ Partial Public Class form1
                                 ' A variable-length test ends when every enabled rule holds
                                 ' (numTerminationRules of them), or at maxLength regardless.
                                 If RadioButton52.Checked = True Then
-                                    Dim eligibleAlt As Integer = 0
+                                    Dim nRulesMet As Integer = 0
                                     If CheckBox51.Checked = True Then
                                         If t >= minLength Then
-                                            eligibleAlt += 1
+                                            nRulesMet += 1
                                         End If
                                     End If
 
                                     If CheckBox52.Checked = True Then
                                         If t <= maxLength Then
-                                            eligibleAlt += 1
+                                            nRulesMet += 1
                                         End If
                                     End If
 
                                     If CheckBox53.Checked = True Then
                                         If seeEst(i, t) <= maxSEE Then
-                                            eligibleAlt += 1
+                                            nRulesMet += 1
                                         End If
                                     End If
 
@@ -359,12 +359,12 @@ Partial Public Class form1
                                             Next
 
                                             If jumping = True Then
-                                                eligibleAlt += 1
+                                                nRulesMet += 1
                                             End If
                                         End If
                                     End If
 
-                                    If eligibleAlt = numTerminationRules Or t = maxLength Then
+                                    If nRulesMet = numTerminationRules Or t = maxLength Then
                                         testEndLength(i) = t
                                     End If
                                 End If 'end of termination'
@@ -380,10 +380,10 @@ Partial Public Class form1
                     ToolStripProgressBar3.Value = slot
                     Application.DoEvents()
                     ' A copy, so these counts stay as of this slot while the live ones grow.
-                    nomConstraintCountI = eligibleItemTypeCount.Clone()
+                    nAct = nAdm.Clone()
                 Next ' end of slot per day
 
-                nomConstraintCountII = eligibleItemTypeCount.Clone()
+                nDayAdm = nAdm.Clone()
             End While 'end of examinees'
 
             Dim noItemExceedTargetExp As Integer = 0
@@ -400,10 +400,10 @@ Partial Public Class form1
                         ' The target count is n * targetExp, e.g. 1000 * 0.2 = 200. An item used
                         ' 400 times gets its parameter multiplied by 200 / 400 * 0.9 = 0.45; items
                         ' at or under target keep theirs.
-                        If eligibleItemTypeCount(i) > n * targetExp Then
+                        If nAdm(i) > n * targetExp Then
                             nItemExceedTargetExp += 1
-                            totalDiffExp += eligibleItemTypeCount(i) - n * targetExp
-                            Dim d As Single = ((n * targetExp) / eligibleItemTypeCount(i)) * 0.9
+                            totalDiffExp += nAdm(i) - n * targetExp
+                            Dim d As Single = ((n * targetExp) / nAdm(i)) * 0.9
                             PAS(i) = PAS(i) * d 'Adjust the PSA parameter(resulting in a change of Pi(theta), the probability of item selection, Pi(theta))'
                         End If
 
@@ -411,8 +411,8 @@ Partial Public Class form1
                             maxExpRate = PAS(i)
                         End If
 
-                        If maxObservedExpRate < (eligibleItemTypeCount(i) / n) Then
-                            maxObservedExpRate = eligibleItemTypeCount(i) / n
+                        If maxObservedExpRate < (nAdm(i) / n) Then
+                            maxObservedExpRate = nAdm(i) / n
                             itemID_maxExpRate = i
                         End If
                     Next
@@ -449,23 +449,23 @@ Partial Public Class form1
                         For i = 1 To m
                             ' The same rule per interval, with the target taken from the examinees
                             ' whose initial theta lies in that interval.
-                            If nomInterPos_CMM_item(i, j) > tmp_count(j) * targetExp Then
+                            If nAdm_CMM(i, j) > nExamineesInInterval(j) * targetExp Then
                                 nItemExceedTargetExp_BIN(j) += 1
-                                totalDiffExp_BIN(j) = totalDiffExp_BIN(j) + (nomInterPos_CMM_item(i, j) - tmp_count(j) * targetExp)
-                                Dim d As Single = ((tmp_count(j) * targetExp) / nomInterPos_CMM_item(i, j)) * 0.9
+                                totalDiffExp_BIN(j) = totalDiffExp_BIN(j) + (nAdm_CMM(i, j) - nExamineesInInterval(j) * targetExp)
+                                Dim d As Single = ((nExamineesInInterval(j) * targetExp) / nAdm_CMM(i, j)) * 0.9
                                 PAS_CMM(i, j) = PAS_CMM(i, j) * d
                             End If
 
                             ' An interval with no examinees gives a zero divisor here and below.
-                            If maxExpRate(j) < (nomInterPos_CMM_item(i, j) / tmp_count(j)) Then
-                                maxExpRate(j) = nomInterPos_CMM_item(i, j) / tmp_count(j)
+                            If maxExpRate(j) < (nAdm_CMM(i, j) / nExamineesInInterval(j)) Then
+                                maxExpRate(j) = nAdm_CMM(i, j) / nExamineesInInterval(j)
                                 itemID_maxExpRate(j) = i
                             End If
                         Next
 
                         noItemExceedTargetExp += nItemExceedTargetExp_BIN(j)
                         totalDiffExp_BIN_II(j) = totalDiffExp_BIN_II(j) + nItemExceedTargetExp_BIN(j)
-                        totalDiffExp_BIN(j) = totalDiffExp_BIN(j) / (nItemExceedTargetExp_BIN(j) * (tmp_count(j) * targetExp))
+                        totalDiffExp_BIN(j) = totalDiffExp_BIN(j) / (nItemExceedTargetExp_BIN(j) * (nExamineesInInterval(j) * targetExp))
                         TextBox100.AppendText("(Interval " & j & ") " & nItemExceedTargetExp_BIN(j) & " items exceeded the target exposure by " & Format(totalDiffExp_BIN(j) * 100, "0") & "% in average. Maximum observed exposure rate was " & Format(maxExpRate(j), "0.000") & " (Item " & itemID_maxExpRate(j) & ")." & vbCrLf)
                     Next
 

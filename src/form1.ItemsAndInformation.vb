@@ -85,16 +85,16 @@ Partial Public Class form1
             TextBox52.Text = ""
         Else
             If ListBox1.SelectedIndex <> -1 Then
-                Dim coldatup() As String
+                Dim fields() As String
                 ' Entries are tab separated, and fields 1 to 3 supply the three base values.
-                coldatup = ListBox1.Items(ListBox1.SelectedIndex).split(vbTab)
-                TextBox211.Text = coldatup(1)
+                fields = ListBox1.Items(ListBox1.SelectedIndex).split(vbTab)
+                TextBox211.Text = fields(1)
                 ' Sums here are not rounded, unlike the three-decimal format used when the change
                 ' boxes are edited.
                 If TextBox22.Text <> "" Then TextBox21.Text = CStr(CSng(TextBox211.Text) + CSng(TextBox22.Text))
-                TextBox43.Text = coldatup(2)
+                TextBox43.Text = fields(2)
                 If TextBox46.Text <> "" Then TextBox47.Text = CStr(CSng(TextBox43.Text) + CSng(TextBox46.Text))
-                TextBox52.Text = coldatup(3)
+                TextBox52.Text = fields(3)
                 If TextBox44.Text <> "" Then TextBox51.Text = CStr(CSng(TextBox52.Text) + CSng(TextBox44.Text))
             End If
         End If
@@ -163,17 +163,17 @@ Partial Public Class form1
     Private Sub ImportItem(ByVal parname)
         FileOpen(71, parname, OpenMode.Input)
         Dim totalcate, td, k, icate, orderk As Integer
-        Dim strtotalmn, coldatup As String
+        Dim countsLine, sizeLine As String
 
         LineInput(71)
         LineInput(71)
-        strtotalmn = LineInput(71)
+        countsLine = LineInput(71)
 
         ' The third header line has fixed columns: block count at 8, item count at 13 and td at
         ' 18, each 5 characters wide.
-        totalcate = CInt(strtotalmn.Substring(8, 5))
-        m = CInt(strtotalmn.Substring(13, 5))
-        td = CInt(strtotalmn.Substring(18, 5))
+        totalcate = CInt(countsLine.Substring(8, 5))
+        m = CInt(countsLine.Substring(13, 5))
+        td = CInt(countsLine.Substring(18, 5))
 
         ' Arrays are indexed from 1, so item k sits at index k. b has room for 20 category
         ' columns, which bounds the category count an item can have.
@@ -187,14 +187,14 @@ Partial Public Class form1
         ' sizes.
         totallines = Int((totalcate - 1) / 30) + 1
         For icate = 1 To totallines
-            coldatup = LineInput(71)
+            sizeLine = LineInput(71)
             If icate = totallines Then
                 leftcate = totalcate - 30 * (icate - 1)
             Else
                 leftcate = 30
             End If
             For k = 1 To leftcate
-                ncate(k + (icate - 1) * 30) = CInt(coldatup.Substring(k * 5 - 5, 5))
+                ncate(k + (icate - 1) * 30) = CInt(sizeLine.Substring(k * 5 - 5, 5))
             Next
             If totallines = icate Then
                 Continue For
@@ -207,19 +207,19 @@ Partial Public Class form1
         For icate = 1 To totalcate
             For k = 1 To ncate(icate)
                 orderk += 1
-                coldatup = LineInput(71)
+                sizeLine = LineInput(71)
                 ' Item lines are fixed width: ID in the first 8 characters, categories at 8, then
                 ' a, b and c in 10-character fields at 17, 37 and 57.
-                itemID(orderk) = coldatup.Substring(0, 8)
-                cate(orderk) = CInt(coldatup.Substring(8, 5))
-                a(orderk, 1) = CSng(coldatup.Substring(17, 10))
-                b(orderk, 1) = CSng(coldatup.Substring(37, 10))
-                c(orderk, 1) = CSng(coldatup.Substring(57, 10))
+                itemID(orderk) = sizeLine.Substring(0, 8)
+                cate(orderk) = CInt(sizeLine.Substring(8, 5))
+                a(orderk, 1) = CSng(sizeLine.Substring(17, 10))
+                b(orderk, 1) = CSng(sizeLine.Substring(37, 10))
+                c(orderk, 1) = CSng(sizeLine.Substring(57, 10))
 
                 ' difabc keeps a copy of the a, b and c read from the file, in rows 0 to 2.
-                difabc(0, orderk) = CSng(coldatup.Substring(17, 10))
-                difabc(1, orderk) = CSng(coldatup.Substring(37, 10))
-                difabc(2, orderk) = CSng(coldatup.Substring(57, 10))
+                difabc(0, orderk) = CSng(sizeLine.Substring(17, 10))
+                difabc(1, orderk) = CSng(sizeLine.Substring(37, 10))
+                difabc(2, orderk) = CSng(sizeLine.Substring(57, 10))
 
                 If cate(orderk) = 2 Then
                     model(orderk) = "3PLM"
@@ -234,7 +234,7 @@ Partial Public Class form1
                 ' in one block are read as all dichotomous or all polytomous. One shared line of
                 ' category values then applies to every item in the block.
                 If cate(orderk) > 2 Then
-                    coldatup = LineInput(71)
+                    sizeLine = LineInput(71)
                     ' For td values other than 1, 3, 5 and 7, only the shared line is consumed.
                     ' Columns 1 and up then keep just the single b read from the item line.
                     If (td = 1) Or (td = 3) Then ' to read /b1 values
@@ -244,7 +244,7 @@ Partial Public Class form1
                             ' 0.2 give 0.3.
                             b(orderk - ncate(icate) + k, 0) = b(orderk - ncate(icate) + k, 1)
                             For nPCM As Integer = 1 To cate(orderk - ncate(icate) + k)
-                                b(orderk - ncate(icate) + k, nPCM) = b(orderk - ncate(icate) + k, 0) - CSng(coldatup.Substring((nPCM - 1) * 10, 10))
+                                b(orderk - ncate(icate) + k, nPCM) = b(orderk - ncate(icate) + k, 0) - CSng(sizeLine.Substring((nPCM - 1) * 10, 10))
                             Next
                         Next
                         LineInput(71)
@@ -255,15 +255,15 @@ Partial Public Class form1
                                 ' Here the first 10-character field of the shared line is passed
                                 ' over and cate minus 1 values are read. For td 1 or 3, cate
                                 ' values are read starting from the first field.
-                                b(orderk - ncate(icate) + k, nGRM) = b(orderk - ncate(icate) + k, 0) - CSng(coldatup.Substring((nGRM - 1) * 10 + 10, 10))
+                                b(orderk - ncate(icate) + k, nGRM) = b(orderk - ncate(icate) + k, 0) - CSng(sizeLine.Substring((nGRM - 1) * 10 + 10, 10))
                             Next
                         Next
                         LineInput(71)
                     End If
                 Else
                     ' Dichotomous blocks are followed by two lines that are read and discarded.
-                    coldatup = LineInput(71)
-                    coldatup = LineInput(71)
+                    sizeLine = LineInput(71)
+                    sizeLine = LineInput(71)
                 End If
             End If
         Next
@@ -291,18 +291,18 @@ Partial Public Class form1
     ''' beforehand, and n must be 2 or more for the n - 1 divisors.
     ''' </summary>
     Private Sub ComputePTBS()
-        Dim irespaveragescore, inumofitem As Integer
+        Dim iExaminee, iItem As Integer
         Dim resultstr As String
-        Dim pbasumup As Single
-        Dim sumsdataver, sumsdataverave, standarddevipi As Single()
+        Dim totalScoreSD As Single
+        Dim itemTotalCrossSum, itemSquaredDevSum, itemSD As Single()
 
         FileOpen(33, fullfilename & ".wgr", OpenMode.Input)
         FileOpen(44, fullfilename & ".wgd", OpenMode.Output)
 
-        ReDim sumsdataver(m), sumsdataverave(m), standarddevipi(m)
+        ReDim itemTotalCrossSum(m), itemSquaredDevSum(m), itemSD(m)
         ' ReDim already zero-fills these arrays.
-        sumsdataver.Initialize()
-        sumsdataverave.Initialize()
+        itemTotalCrossSum.Initialize()
+        itemSquaredDevSum.Initialize()
 
         resultstr = "WinGen descriptive statistics for " & fullfilename & ".wgr"
         PrintLine(44, resultstr)
@@ -313,21 +313,21 @@ Partial Public Class form1
         PrintLine(44, resultstr)
         resultstr = "Average number correct score: " & meanX
         PrintLine(44, resultstr)
-        For irespaveragescore = 1 To n
+        For iExaminee = 1 To n
             resultstr = LineInput(33)
-            For inumofitem = 1 To m
+            For iItem = 1 To m
                 ' Each response line carries one digit per item, with item 1 at character 10. The
                 ' file must hold at least n lines.
-                Dim dataichariCorr As Integer = CInt(resultstr.Substring(9 + inumofitem, 1))
-                sumsdataver(inumofitem) += (dataichariCorr - numberCorrectItem(inumofitem) / n) * (x(irespaveragescore) - meanX)
-                sumsdataverave(inumofitem) += (dataichariCorr - numberCorrectItem(inumofitem) / n) ^ 2
+                Dim itemScore As Integer = CInt(resultstr.Substring(9 + iItem, 1))
+                itemTotalCrossSum(iItem) += (itemScore - numberCorrectItem(iItem) / n) * (x(iExaminee) - meanX)
+                itemSquaredDevSum(iItem) += (itemScore - numberCorrectItem(iItem) / n) ^ 2
             Next
-            pbasumup += (x(irespaveragescore) - meanX) ^ 2
+            totalScoreSD += (x(iExaminee) - meanX) ^ 2
         Next
-        pbasumup /= n - 1
-        pbasumup = CSng(Math.Sqrt(pbasumup))
+        totalScoreSD /= n - 1
+        totalScoreSD = CSng(Math.Sqrt(totalScoreSD))
 
-        resultstr = "Standard deviation of number correct score: " & pbasumup
+        resultstr = "Standard deviation of number correct score: " & totalScoreSD
         PrintLine(44, resultstr)
         PrintLine(44)
 
@@ -338,13 +338,13 @@ Partial Public Class form1
         resultstr = "ItemNo." & vbTab & "p-value" & vbTab & "Item*TestCorr."
         PrintLine(44, resultstr)
         PrintLine(44, "=====================")
-        For inumofitem = 1 To m 'calculate the standard deviation of each item's score
-            standarddevipi(inumofitem) = CSng(Math.Sqrt(sumsdataverave(inumofitem) / (n - 1)))
+        For iItem = 1 To m 'calculate the standard deviation of each item's score
+            itemSD(iItem) = CSng(Math.Sqrt(itemSquaredDevSum(iItem) / (n - 1)))
             ' This is the covariance over the product of the two sample SDs, all using n - 1. An
             ' item everyone answered the same way has SD 0, and the Single division then gives
             ' infinity or NaN instead of an error.
-            ptbs(inumofitem) = (sumsdataver(inumofitem) / (n - 1)) / (pbasumup * standarddevipi(inumofitem))
-            resultstr = inumofitem & vbTab & Format(pValue(inumofitem), "0.000") & vbTab & Format(ptbs(inumofitem), "0.000")
+            ptbs(iItem) = (itemTotalCrossSum(iItem) / (n - 1)) / (totalScoreSD * itemSD(iItem))
+            resultstr = iItem & vbTab & Format(pValue(iItem), "0.000") & vbTab & Format(ptbs(iItem), "0.000")
             PrintLine(44, resultstr)
         Next
         PrintLine(44, "=====================")

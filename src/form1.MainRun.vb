@@ -271,13 +271,13 @@ Partial Public Class form1
                     Dim remember_SEE(nPerSlot, nMaxAdminReq) As Single
                     Dim remember_rawSEE(nPerSlot, nMaxAdminReq) As Single
                     Dim remember_resp(nPerSlot, nMaxAdminReq) As Single
-                    Dim remember_genTheta(nPerSlot, nMaxAdminReq) As Single
+                    Dim remember_TIF(nPerSlot, nMaxAdminReq) As Single
                     Dim itemAdmed(nPerSlot, m) As Boolean
                     Dim nItemsProv(nPerSlot) As Integer
                     nItemsProv.Initialize()
                     Dim itemPos(nPerSlot, nMaxAdminReq) As Integer
                     Dim finalProvAdmItems(nPerSlot) As Integer
-                    Dim eachItemExp(nPerSlot, m) As Integer
+                    Dim eachItemResp(nPerSlot, m) As Integer
 
                     'to bring n up to date
                     Dim nRemaining As Integer = n - nExamineesAdmed 'remaining individuals
@@ -395,8 +395,6 @@ Partial Public Class form1
                                     original_theta = CSng(ThetaGrid.Rows(nExamineesAdmed - 1).Cells(1).Value)
                                 End If
 
-                                If flag = False Then flag = False
-
                                 ' finalProvAdmItems keeps counting across stages, so each stage's
                                 ' items follow the previous stage's in remember.
                                 For Each aItem In Modules(SelectedModule - 1).itemList
@@ -425,18 +423,18 @@ Partial Public Class form1
                                         ' Itempool_DIF, because the first match is used directly.
                                         Dim Temp_Item As IEnumerable(Of Item) = From aDIFitem In Itempool_DIF Where aDIFitem.id = aItem.id Select aDIFitem
                                         If moduleSelectionCriterion >= 4 Then
-                                            eachItemExp(iExaminee, finalProvAdmItems(iExaminee)) = Temp_Item(0).GenerateRespDeltaCorrected(CDbl(original_theta))
+                                            eachItemResp(iExaminee, finalProvAdmItems(iExaminee)) = Temp_Item(0).GenerateRespDeltaCorrected(CDbl(original_theta))
                                         Else
-                                            eachItemExp(iExaminee, finalProvAdmItems(iExaminee)) = Temp_Item(0).GenerateResp(CDbl(original_theta))
+                                            eachItemResp(iExaminee, finalProvAdmItems(iExaminee)) = Temp_Item(0).GenerateResp(CDbl(original_theta))
                                         End If
                                     Else 'no DIF is present in this item(s)
                                         If moduleSelectionCriterion >= 4 Then
-                                            eachItemExp(iExaminee, finalProvAdmItems(iExaminee)) = aItem.GenerateRespDeltaCorrected(original_theta)
+                                            eachItemResp(iExaminee, finalProvAdmItems(iExaminee)) = aItem.GenerateRespDeltaCorrected(original_theta)
                                         Else
-                                            eachItemExp(iExaminee, finalProvAdmItems(iExaminee)) = aItem.GenerateResp(original_theta)
+                                            eachItemResp(iExaminee, finalProvAdmItems(iExaminee)) = aItem.GenerateResp(original_theta)
                                         End If
                                     End If
-                                    remember(1, iExaminee, finalProvAdmItems(iExaminee)) = eachItemExp(iExaminee, finalProvAdmItems(iExaminee))
+                                    remember(1, iExaminee, finalProvAdmItems(iExaminee)) = eachItemResp(iExaminee, finalProvAdmItems(iExaminee))
                                 Next 'aItem
 
                                 'theta estimation
@@ -478,11 +476,11 @@ Partial Public Class form1
 
                                 If moduleSelectionCriterion >= 4 Then
                                     Dim TIF_SEE() As Single = ComputeTIF_SEE_Delta(remember, iExaminee, finalProvAdmItems(iExaminee), remember_theta(iExaminee, iModule))
-                                    remember_genTheta(iExaminee, iModule) = TIF_SEE(0)
+                                    remember_TIF(iExaminee, iModule) = TIF_SEE(0)
                                     remember_SEE(iExaminee, iModule) = TIF_SEE(1)
                                 Else
                                     Dim TIF_SEE() As Single = ComputeTIF_SEE(remember, iExaminee, finalProvAdmItems(iExaminee), remember_theta(iExaminee, iModule))
-                                    remember_genTheta(iExaminee, iModule) = TIF_SEE(0)
+                                    remember_TIF(iExaminee, iModule) = TIF_SEE(0)
                                     remember_SEE(iExaminee, iModule) = TIF_SEE(1)
                                 End If
 
@@ -501,7 +499,7 @@ Partial Public Class form1
                                         End If
                                     End If
                                     Dim TIF_SEE() As Single = ComputeTIF_SEE(remember, iExaminee, finalProvAdmItems(iExaminee), remember_theta(iExaminee, iModule))
-                                    remember_genTheta(iExaminee, iModule) = TIF_SEE(0)
+                                    remember_TIF(iExaminee, iModule) = TIF_SEE(0)
                                     remember_SEE(iExaminee, iModule) = TIF_SEE(1)
                                 End If
 
@@ -604,7 +602,7 @@ Partial Public Class form1
                             outputText = outputText.TrimEnd(","c) & vbTab
                             For iModule = 1 To nStage
                                 If iModule <= nItemsProv(iExaminee) Then
-                                    outputText = outputText & String.Format("{0,6}", Format(remember_genTheta(iExaminee, iModule), "0.000")) & ","
+                                    outputText = outputText & String.Format("{0,6}", Format(remember_TIF(iExaminee, iModule), "0.000")) & ","
                                 Else
                                     outputText = outputText & ","
                                 End If
@@ -689,13 +687,13 @@ Partial Public Class form1
 
                 ' Minimum and maximum are taken over true thetas, so the overall statistics cover
                 ' every examinee of this replication.
-                Dim miDom As Double = (From aPerson In resultPersons Select aPerson.theta.Min).Min
+                Dim minDom As Double = (From aPerson In resultPersons Select aPerson.theta.Min).Min
                 Dim maxDom As Double = (From aPerson In resultPersons Select aPerson.theta.Max).Max
 
-                Dim theBIAS As Double = CBIAS(resultPersons, 0, miDom, maxDom)
-                Dim theRMSE As Double = CRMSE(resultPersons, 0, miDom, maxDom)
-                Dim theMAE As Double = CMAE(resultPersons, 0, miDom, maxDom)
-                Dim theSEM As Double = CSEE(resultPersons, 0, miDom, maxDom)
+                Dim theBIAS As Double = CBIAS(resultPersons, 0, minDom, maxDom)
+                Dim theRMSE As Double = CRMSE(resultPersons, 0, minDom, maxDom)
+                Dim theMAE As Double = CMAE(resultPersons, 0, minDom, maxDom)
+                Dim theSEM As Double = CSEE(resultPersons, 0, minDom, maxDom)
 
                 PrintLine(3, "N = " & resultPersons.Count)
                 PrintLine(3, "Overall BIAS(Theta) = " & Format(theBIAS, "0.00000"))
@@ -723,7 +721,7 @@ Partial Public Class form1
                     For ability_theta As Single = 0 To 1.05F Step 0.1F
                         Dim lowerTheta As Single = ability_theta
                         Dim upperTheta As Single = CSng(ability_theta + 0.1)
-                        If ability_theta <= 0.0 And miDom <= 0 Then lowerTheta = CSng(miDom)
+                        If ability_theta <= 0.0 And minDom <= 0 Then lowerTheta = CSng(minDom)
                         If ability_theta >= 1.0 And maxDom >= 1 Then upperTheta = CSng(maxDom)
 
                         Dim afterNOE As Integer = (From aExaminee In resultPersons Where aExaminee.theta(0) >= lowerTheta And aExaminee.theta(0) < upperTheta).Count
@@ -751,7 +749,7 @@ Partial Public Class form1
                     For ability_theta As Single = -9.25F To 8.75F Step 0.5F
                         Dim lowerTheta As Single = ability_theta
                         Dim upperTheta As Single = CSng(ability_theta + 0.5)
-                        If ability_theta <= -9.0 And miDom <= -9 Then lowerTheta = CSng(miDom)
+                        If ability_theta <= -9.0 And minDom <= -9 Then lowerTheta = CSng(minDom)
                         If ability_theta >= 8.75 And maxDom >= 9 Then upperTheta = CSng(maxDom)
 
                         Dim afterNOE As Integer = (From aExaminee In resultPersons Where aExaminee.theta(0) >= lowerTheta And aExaminee.theta(0) < upperTheta).Count

@@ -252,7 +252,7 @@ Partial Public Class form1
         Dim xy As Integer = 0
         Dim retresponse As String
         Dim i As Integer
-        Dim prof As Single
+        Dim prob As Single
         Dim srand As Single
 
         While donesign = False
@@ -273,10 +273,10 @@ Partial Public Class form1
             If administered(i) = False Then
                 ' All items go through the 3PLM formula. 1PLM and 2PLM items were stored with A =
                 ' 1 or C = 0, so the same call covers them.
-                prof = Prob3PLM(trueTheta, preA(i, 1), preB(i, 1), preC(i, 1))
+                prob = Prob3PLM(trueTheta, preA(i, 1), preB(i, 1), preC(i, 1))
                 srand = Rnd()
-                ' Scores 1 with probability prof.
-                If prof >= srand Then
+                ' Scores 1 with probability prob.
+                If prob >= srand Then
                     itemscored(i) = 1
                 Else
                     itemscored(i) = 0
