@@ -79,8 +79,8 @@ Partial Public Class form1
             ' or more than 6, the result stays at 2.
             wgaUb = UBound(wgaLineString) + 1
 
-            wgaElement(1) = CStr(wgaLineString(1))
-            wgaElement(0) = CStr(wgaLineString(0))
+            wgaElement(1) = wgaLineString(1)
+            wgaElement(0) = wgaLineString(0)
 
             If wgaUb = 2 Then
                 nDim = 1
@@ -237,7 +237,7 @@ Partial Public Class form1
 
                 ' A model matched by none of these blocks keeps zero parameters and an empty
                 ' count.
-                If (model(i).ToString.ToUpper = "1PLM") Then
+                If (model(i).ToUpper = "1PLM") Then
 
                     If long_format Then
                         cont(i) = CInt(p(1))
@@ -245,14 +245,14 @@ Partial Public Class form1
                         b(i, 1) = CSng(p(4))
                         c(i, 1) = 0
                     Else
-                        cont(i) = CInt(1)
+                        cont(i) = 1
                         a(i, 1) = 1
                         b(i, 1) = CSng(p(3))
                         c(i, 1) = 0
                     End If
                 End If
 
-                If (model(i).ToString.ToUpper = "2PLM") Then
+                If (model(i).ToUpper = "2PLM") Then
 
                     If long_format Then
                         cont(i) = CInt(p(1))
@@ -260,14 +260,14 @@ Partial Public Class form1
                         b(i, 1) = CSng(p(5))
                         c(i, 1) = 0
                     Else
-                        cont(i) = CInt(1)
+                        cont(i) = 1
                         a(i, 1) = CSng(p(3))
                         b(i, 1) = CSng(p(4))
                         c(i, 1) = 0
                     End If
                 End If
 
-                If (model(i).ToString.ToUpper = "3PLM") Then
+                If (model(i).ToUpper = "3PLM") Then
 
                     If long_format Then
                         cont(i) = CInt(p(1))
@@ -275,14 +275,14 @@ Partial Public Class form1
                         b(i, 1) = CSng(p(5))
                         c(i, 1) = CSng(p(6))
                     Else
-                        cont(i) = CInt(1)
+                        cont(i) = 1
                         a(i, 1) = CSng(p(3))
                         b(i, 1) = CSng(p(4))
                         c(i, 1) = CSng(p(5))
                     End If
                 End If
 
-                If (model(i).ToString.ToUpper = "DRFM3") Then
+                If (model(i).ToUpper = "DRFM3") Then
 
                     If long_format Then
                         cont(i) = CInt(p(1))
@@ -294,7 +294,7 @@ Partial Public Class form1
                     Else
                         ' The short layout keeps the guessing value as read, with no replacement
                         ' of 1 by 0.
-                        cont(i) = CInt(1)
+                        cont(i) = 1
                         a(i, 1) = CSng(p(3))
                         b(i, 1) = CSng(p(4))
                         c(i, 1) = CSng(p(5))

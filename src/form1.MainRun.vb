@@ -365,7 +365,7 @@ Partial Public Class form1
                                     ' itemPos. It is overwritten with "0" before the array is
                                     ' passed on, so AddShapedModule never sees it.
                                     Dim m1 As Integer = CInt(shapedModule(0))
-                                    shapedModule(0) = CStr(0)
+                                    shapedModule(0) = "0"
 
                                     ' Stages and Modules are cleared at each examinee's first
                                     ' stage, so Modules(SelectedModule - 1) below reads modules

@@ -83,7 +83,7 @@ Partial Public Class form1
                 ' contentScript is (1,k), so Length is 2(k+1) and this gives k entries. For
                 ' example, bounds (1,6) give 14 and then 6.
                 Dim halfScriptLength As Integer = (contentScript.Length - 2) / 2
-                Dim remainder As Integer = CInt(0)
+                Dim remainder As Integer = 0
                 Math.DivRem(previous + c - 1, halfScriptLength, remainder)
                 ' Makes the cycle 1-based. With 4 entries, position 5 gives 1 and position 8 gives
                 ' 4.

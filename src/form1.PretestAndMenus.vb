@@ -108,7 +108,7 @@ Partial Public Class form1
 
 
 
-                If preModel(i).ToString.ToUpper = "1PLM" Then
+                If preModel(i).ToUpper = "1PLM" Then
                     ' 1PLM fixes A at 1 and C at 0, so the 3PLM formula used in simulation reduces
                     ' to it.
                     If extendedformat Then
@@ -127,7 +127,7 @@ Partial Public Class form1
 
                 End If
 
-                If preModel(i).ToString.ToUpper = "2PLM" Then
+                If preModel(i).ToUpper = "2PLM" Then
                     If extendedformat Then
                         PreCont(i) = CInt(temp(1))
                         preA(i, 1) = temp(4)
@@ -142,7 +142,7 @@ Partial Public Class form1
 
                 End If
 
-                If preModel(i).ToString.ToUpper = "3PLM" Then
+                If preModel(i).ToUpper = "3PLM" Then
                     If extendedformat Then
                         PreCont(i) = CInt(temp(1))
                         preA(i, 1) = temp(4)

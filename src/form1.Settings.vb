@@ -401,7 +401,7 @@ Partial Public Class form1
         wgi = wgi.TrimEnd(" ")
         ' A path ending in "wgix" (in any case) selects the layout with one extra leading column,
         ' which shifts every field by one. A path shorter than 4 characters makes Substring throw.
-        Dim tStr As String = wgi.ToLower.Substring(wgi.ToString.Length - (4), 4)
+        Dim tStr As String = wgi.ToLower.Substring(wgi.Length - 4, 4)
         If tStr = "wgix" Then wgix = True
 
         FileOpen(2, wgi, OpenMode.Input)
@@ -433,7 +433,7 @@ Partial Public Class form1
 
             ' The layout is chosen by the base bank's model(i), not by the model in this file. DIF
             ' rows must therefore be in the same item order as the base bank.
-            If model(i).ToString.ToUpper = "1PLM" Then
+            If model(i).ToUpper = "1PLM" Then
                 If wgix Then
                     dif_a(i, 1) = 1
                     dif_b(i, 1) = line(4)
@@ -444,7 +444,7 @@ Partial Public Class form1
                     dif_c(i, 1) = 0
                 End If
             End If
-            If model(i).ToString.ToUpper = "2PLM" Then
+            If model(i).ToUpper = "2PLM" Then
                 If wgix Then
                     dif_a(i, 1) = line(4)
                     dif_b(i, 1) = line(5)
@@ -455,7 +455,7 @@ Partial Public Class form1
                     dif_c(i, 1) = 0
                 End If
             End If
-            If model(i).ToString.ToUpper = "3PLM" Then
+            If model(i).ToUpper = "3PLM" Then
                 If wgix Then
                     dif_a(i, 1) = line(4)
                     dif_b(i, 1) = line(5)
@@ -466,7 +466,7 @@ Partial Public Class form1
                     dif_c(i, 1) = line(5)
                 End If
             End If
-            If model(i).ToString.ToUpper = "DRFM3" Then
+            If model(i).ToUpper = "DRFM3" Then
                 If wgix Then
                     ' For DRFM3 items, the content area comes from the file only in the wgix
                     ' layout. Otherwise it is set to 1, which also affects content balancing.

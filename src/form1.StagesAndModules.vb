@@ -23,8 +23,8 @@ Partial Public Class form1
             Dim buffer1 As String = LineInput(161)
             ' The line is split on both ':' and '@'. A line with neither character ends the read,
             ' so a blank line stops loading.
-            Dim indexstr1() As String = buffer1.Split(CChar(":"))
-            Dim indexstr2() As String = buffer1.Split(CChar("@"))
+            Dim indexstr1() As String = buffer1.Split(":"c)
+            Dim indexstr2() As String = buffer1.Split("@"c)
 
             ' A header line with no ':' that contains "MI" switches later lines into the module
             ' box. The header itself is skipped by reading the next line right away, which throws
@@ -97,7 +97,7 @@ Partial Public Class form1
         Dim ismodule As Boolean = False
         Do While Not EOF(162)
             Dim buffer1 As String = LineInput(162)
-            Dim indexstr() As String = buffer1.Split(CChar(":"))
+            Dim indexstr() As String = buffer1.Split(":"c)
             ' The first colon-free line holding both '(' and ')' starts the target TIF section. It
             ' and all later lines go to TextBox622, and earlier lines go to the size box.
             If (indexstr.Length = 1 And indexstr(0).ToUpper.Contains("(") And indexstr(0).ToUpper.Contains(")")) Then
@@ -134,12 +134,12 @@ Partial Public Class form1
                 MessageBox.Show("The simbol '@' cannot be used in MSTGen. Test module not updated.")
                 Return
             End If
-            Dim aSplit() As String = expmodules(i).Split(CChar(":"))
+            Dim aSplit() As String = expmodules(i).Split(":"c)
             If (aSplit.Length = 1) Then
                 Exit For
             Else
                 Modules.Add(New TestModule(aSplit(0)))
-                Dim bSplit() As String = aSplit(1).Split(CChar(","))
+                Dim bSplit() As String = aSplit(1).Split(","c)
                 Dim thislist As List(Of Item)
                 For Each ss As String In bSplit
                     ' Indexing the first match throws if no item has this name. Button13 reports
@@ -157,11 +157,11 @@ Partial Public Class form1
         ' use.
         Do Until s = expstages.Length
             s = s + 1
-            Dim aSplit() As String = expstages(s - 1).Split(CChar(":"))
+            Dim aSplit() As String = expstages(s - 1).Split(":"c)
             If (aSplit.Length = 1) Then
                 Exit Do
             Else
-                Dim bSplit() As String = aSplit(1).Split(CChar(","))
+                Dim bSplit() As String = aSplit(1).Split(","c)
                 Stages.Add(New TestStage(CStr(s)))
                 For Each ss In bSplit
                     Dim thislist As IEnumerable(Of TestModule)
@@ -192,7 +192,7 @@ Partial Public Class form1
             For Each thisModule In thisStage.moduleList
                 stageInfo = stageInfo & CStr(thisModule.moduleIndex) & ","
             Next
-            UpdateReport = UpdateReport & stageInfo.TrimEnd(CChar(",")) & vbNewLine
+            UpdateReport = UpdateReport & stageInfo.TrimEnd(","c) & vbNewLine
         Next
 
         UpdateReport = UpdateReport & vbNewLine
@@ -244,7 +244,7 @@ Partial Public Class form1
         ' Each "stage:size" line stores a size at the index given by the stage number, not by line
         ' order.
         For i As Integer = 0 To sizeBuffer.Length - 1 Step +1
-            Dim a_split() As String = sizeBuffer(i).Split(CChar(":"))
+            Dim a_split() As String = sizeBuffer(i).Split(":"c)
             If (a_split.Length = 1) Then
                 Exit For
             End If
@@ -257,9 +257,9 @@ Partial Public Class form1
         ' read targetTIFs
         Dim targetTIFBuffer() As String = TextBox622.Text.Split(CChar(vbNewLine))
         ' The first TIF line must be "(lower,upper,intervals)". Later lines are "stage:v1,...,vN".
-        Dim tifSplit() As String = targetTIFBuffer(0).Split(CChar("("))
-        Dim tifSplit2() As String = tifSplit(1).Split(CChar(")"))
-        Dim tifSplit3() As String = tifSplit2(0).Split(CChar(","))
+        Dim tifSplit() As String = targetTIFBuffer(0).Split("("c)
+        Dim tifSplit2() As String = tifSplit(1).Split(")"c)
+        Dim tifSplit3() As String = tifSplit2(0).Split(","c)
         targetTIFLowerBound = CSng((tifSplit3(0)))
         targetTIFUpperBound = CSng((tifSplit3(1)))
         targetTIFIntervals = CInt((tifSplit3(2)))
@@ -274,11 +274,11 @@ Partial Public Class form1
 
 
         For i As Integer = 1 To targetTIFBuffer.Length - 1 Step +1
-            Dim tifline() As String = targetTIFBuffer(i).Split(CChar(":"))
+            Dim tifline() As String = targetTIFBuffer(i).Split(":"c)
             If (tifline.Length = 1) Then
                 Exit For
             End If
-            Dim targetTIF() As String = tifline(1).Split(CChar(","))
+            Dim targetTIF() As String = tifline(1).Split(","c)
             For j As Integer = 0 To targetTIF.Length - 1
                 ' A line with more values than intervals, or a stage number above nStage, throws
                 ' here.

@@ -370,11 +370,6 @@ L0:
         Dim U1, U2, w0_105 As Single
         Dim V, W As Single
         Dim Z, R, S, T As Single
-        Dim MaxDoubleSingle As Single
-        Dim MinDoubleSingle As Single
-
-        MaxDoubleSingle = 3.4028235E+38
-        MinDoubleSingle = -3.4028235E+38
 
         ' Natural log of 4.
         Log4Single = 1.3862944
@@ -402,7 +397,7 @@ L0:
                 del = 1
             Else
                 gamma = b
-                del = 1 / (1 + ((a / (MaxDoubleSingle * b)) ^ b))
+                del = 1 / (1 + ((a / (Single.MaxValue * b)) ^ b))
             End If
             ki = a + gamma
         End If
@@ -415,7 +410,7 @@ L0:
             V = U1 * U1 * U2
 
             'U1 = 0 is very unlikely
-            If (U1 < MinDoubleSingle) Or (V <= 0) Then
+            If (U1 < Single.MinValue) Or (V <= 0) Then
 
             ElseIf U1 < del Then
                 'Flag 5.2
