@@ -2,7 +2,7 @@ Option Explicit On
 Partial Public Class form1
     Inherits Form
 
-    Sub RedButton()
+    Sub GenItem()
 
         ' The first and second box of each parameter mean different things per distribution: min
         ' and max for Uniform, mean and spread for Normal, the two beta parameters for Beta.
@@ -14,7 +14,7 @@ Partial Public Class form1
         Dim m0 As Integer
         Dim minmax As Single
         Dim minmax1 As Single
-        Dim rstudent As Boolean
+        Dim firstDraw As Boolean
 
         If CheckBox2.Checked = False Then
 
@@ -160,14 +160,14 @@ Partial Public Class form1
                 If ComboBox4.Text.ToLower = "beta" Then
                     ' True is passed only on the first random_beta call of this batch; every later
                     ' call in these loops passes False.
-                    rstudent = True
+                    firstDraw = True
                     For j = 1 To m : cate(j) = ComboBox1.Text : model(j) = ComboBox3.Text.ToUpper
                         For k = 1 To 10
                             ' Maps a draw linearly from 0..1 onto -3..3: 0 gives -3, 0.5 gives 0,
                             ' 1 gives 3. Here minmax and minmax1 are passed as the two beta
                             ' parameters, not as bounds.
-                            b(j, k) = random_beta(minmax, minmax1, rstudent) * 6 - 3
-                            rstudent = False
+                            b(j, k) = random_beta(minmax, minmax1, firstDraw) * 6 - 3
+                            firstDraw = False
                         Next
                     Next
                 End If
@@ -187,11 +187,11 @@ Partial Public Class form1
                     Next
                 End If
                 If ComboBox4.Text.ToLower = "beta" Then
-                    rstudent = True
+                    firstDraw = True
                     For j = 1 To m : cate(j) = ComboBox1.Text : model(j) = ComboBox3.Text.ToUpper
                         For k = 1 To 9
-                            b(j, k) = random_beta(minmax, minmax1, rstudent) * 6 - 3
-                            rstudent = False
+                            b(j, k) = random_beta(minmax, minmax1, firstDraw) * 6 - 3
+                            firstDraw = False
                         Next
                     Next
                 End If
@@ -271,11 +271,11 @@ Partial Public Class form1
                     Next
                 End If
                 If ComboBox5.Text.ToLower = "beta" Then
-                    rstudent = True
+                    firstDraw = True
                     For j = 1 To m : cate(j) = ComboBox1.Text : model(j) = ComboBox3.Text.ToUpper
                         For k = 1 To 9
-                            c(j, k) = CSng(random_beta(c_par1, c_par2, rstudent))
-                            rstudent = False
+                            c(j, k) = CSng(random_beta(c_par1, c_par2, firstDraw))
+                            firstDraw = False
                         Next
                     Next
                 End If
@@ -607,11 +607,11 @@ Partial Public Class form1
                     Next
                 End If
                 If ComboBox4.Text = "Beta" Then
-                    rstudent = True
+                    firstDraw = True
                     For j = 1 + m To m + m0 : cate(j) = ComboBox1.Text : model(j) = ComboBox3.Text
                         For k = 1 To 10
-                            b(j, k) = random_beta(minmax, minmax1, rstudent) * 6 - 3
-                            rstudent = False
+                            b(j, k) = random_beta(minmax, minmax1, firstDraw) * 6 - 3
+                            firstDraw = False
                         Next
                     Next
                 End If
@@ -631,11 +631,11 @@ Partial Public Class form1
                     Next
                 End If
                 If ComboBox4.Text = "Beta" Then
-                    rstudent = True
+                    firstDraw = True
                     For j = 1 + m To m + m0 : cate(j) = ComboBox1.Text : model(j) = ComboBox3.Text
                         For k = 1 To 9
-                            b(j, k) = random_beta(minmax, minmax1, rstudent) * 6 - 3
-                            rstudent = False
+                            b(j, k) = random_beta(minmax, minmax1, firstDraw) * 6 - 3
+                            firstDraw = False
                         Next
                     Next
                 End If
@@ -707,11 +707,11 @@ Partial Public Class form1
                     Next
                 End If
                 If ComboBox5.Text = "Beta" Then
-                    rstudent = True
+                    firstDraw = True
                     For j = 1 + m To m + m0 : cate(j) = ComboBox1.Text : model(j) = ComboBox3.Text
                         For k = 1 To 9
-                            c(j, k) = random_beta(c_par1, c_par2, rstudent)
-                            rstudent = False
+                            c(j, k) = random_beta(c_par1, c_par2, firstDraw)
+                            firstDraw = False
                         Next
                     Next
                 End If

@@ -63,7 +63,7 @@ Partial Public Class form1
         For c As Integer = 0 To targetTIFIntervals - 1
             Dim tempTheta As Single = theta + targetTIFLowerBound + c * informationDelta
             For q = 1 To m
-                If itemAdministered(i, q) = vbTrue Then infoAccumulated(c) += ComputeIIF(a(q, 1), b(q, 1), Me.c(q, 1), tempTheta)
+                If itemAdministered(i, q) = True Then infoAccumulated(c) += ComputeIIF(a(q, 1), b(q, 1), Me.c(q, 1), tempTheta)
             Next q
             ' This is the information still needed at each point after the items already given. It
             ' is floored at 0 when the target is already exceeded.
@@ -109,8 +109,7 @@ Partial Public Class form1
             Next
             Dim counter(contentPercent.Length / 2 - 1) As Object
             For j = 1 To m
-                If itemAdministered(i, j) = vbTrue Then
-                    Dim c As Integer = CInt(cont(j))
+                If itemAdministered(i, j) = True Then
                     For k As Integer = 1 To contentPercent.Length / 2 - 1
                         If contentPercent(0, k) = cont(j) Then
                             counter(k) += 1
@@ -122,22 +121,22 @@ Partial Public Class form1
             Dim selectedContentID As Integer
             Dim proportion As Single
             For module1 = 1 To n
-                Dim lock As Boolean = vbFalse
-                Do While lock = vbFalse
+                Dim lock As Boolean = False
+                Do While lock = False
                     selectedContentID = CInt(Math.Ceiling(Rnd() * (contentPercent.Length / 2 - 1)))
                     If selectedContentID = 0 Then selectedContentID = 1
                     ' The very first item of the test has no history, so any content area is
                     ' accepted.
                     If previous + module1 = 1 Then
                         thisScript = CInt(contentPercent(0, (selectedContentID)))
-                        lock = vbTrue
+                        lock = True
                     Else
                         proportion = counter(selectedContentID) / (previous + module1)
                         ' An area is accepted only while its share so far is below its target.
                         ' Otherwise another random area is drawn.
                         If proportion < relaxedProportion(1, selectedContentID) Then
                             thisScript = CInt(contentPercent(0, (selectedContentID)))
-                            lock = vbTrue
+                            lock = True
                         End If
                     End If
                 Loop
@@ -149,17 +148,17 @@ Partial Public Class form1
 
         'initial module
         For a As Integer = 1 To n
-            Dim lock As Boolean = vbFalse
+            Dim lock As Boolean = False
             Dim selectedItem As Integer
-            Do While lock = vbFalse
+            Do While lock = False
                 selectedItem = CInt(1 + Math.Floor(Rnd() * (m + 1)))
                 ' Keeps the index within 1 to m.
                 If selectedItem > m Then selectedItem = m
                 ' This needs an unadministered item for every script slot, or the loop never ends.
                 ' Method 1 skips the content match. An item already in the module is drawn again.
-                If itemAdministered(i, selectedItem) = vbFalse And Not nextModule.Contains(CStr(selectedItem)) And (contentBalancingMethod = 1 Or (cont(selectedItem) = contentBalancingScript(a))) Then
+                If itemAdministered(i, selectedItem) = False And Not nextModule.Contains(CStr(selectedItem)) And (contentBalancingMethod = 1 Or (cont(selectedItem) = contentBalancingScript(a))) Then
                     nextModule(a) = selectedItem
-                    lock = vbTrue
+                    lock = True
                 End If
             Loop
         Next
@@ -179,7 +178,7 @@ Partial Public Class form1
             ' The error is squared, so surplus information is penalised as well as shortfall.
             currentMSE += tempError ^ 2
             'save the module if all intervals are satisfied and indicated that module can be out of bound
-            If Me.CheckBox10.Checked = vbTrue And tempError >= 0 Then
+            If Me.CheckBox10.Checked = True And tempError >= 0 Then
                 CountNumberOfIntervalSatisfyingTIFConstraint += 1
             End If
         Next
@@ -195,19 +194,19 @@ Partial Public Class form1
             Dim substituteModule As Integer
             substituteModule = CInt(1 + Math.Floor(Rnd() * (n + 1)))
             If substituteModule > n Then substituteModule = n
-            Dim flag1 As Boolean = vbFalse
-            Do While flag1 = vbFalse
+            Dim flag1 As Boolean = False
+            Do While flag1 = False
                 Dim selectedItem As Integer
                 selectedItem = CInt(1 + Math.Floor(Rnd() * (m + 1)))
                 If selectedItem > m Then selectedItem = m
-                Dim result As Boolean = vbFalse
+                Dim result As Boolean = False
                 For k = 1 To n
                     ' Rejects an item already in the module, so the swap cannot duplicate an item.
-                    If nextModule(k) = selectedItem Then result = vbTrue
+                    If nextModule(k) = selectedItem Then result = True
                 Next
-                If result = vbFalse And itemAdministered(i, selectedItem) = vbFalse And (contentBalancingMethod = 1 Or cont(selectedItem) = contentBalancingScript(substituteModule)) Then
+                If result = False And itemAdministered(i, selectedItem) = False And (contentBalancingMethod = 1 Or cont(selectedItem) = contentBalancingScript(substituteModule)) Then
                     computeCandidateModule(substituteModule) = selectedItem
-                    flag1 = vbTrue
+                    flag1 = True
                 End If
             Loop
             'compute MSE
@@ -221,7 +220,7 @@ Partial Public Class form1
                 Next
                 Dim tempError As Single = CSng(candidateError(c) - targetError(c))
                 candidateMSE += tempError ^ 2
-                If Me.CheckBox10.Checked = vbTrue And tempError >= 0 Then
+                If Me.CheckBox10.Checked = True And tempError >= 0 Then
                     CountNumberOfIntervalSatisfyingTIFConstraint += 1
                 End If
             Next
@@ -235,7 +234,7 @@ Partial Public Class form1
             End If
 
             'minimum error reached, by the module just kept
-            If Me.CheckBox10.Checked = vbTrue And CountNumberOfIntervalSatisfyingTIFConstraint = targetTIFIntervals And currentMSE = candidateMSE Then iteration = nIteration4MSTS + 1
+            If Me.CheckBox10.Checked = True And CountNumberOfIntervalSatisfyingTIFConstraint = targetTIFIntervals And currentMSE = candidateMSE Then iteration = nIteration4MSTS + 1
         Next
 
         nextModule(0) = CStr(nIteration)

@@ -605,7 +605,7 @@ L0:
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
-        RedButton()
+        GenItem()
     End Sub
 
 
