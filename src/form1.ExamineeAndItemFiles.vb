@@ -1,25 +1,25 @@
 Partial Public Class form1
     Inherits System.Windows.Forms.Form
 
-    Private Sub sort(ByVal v1 As Integer, ByVal v2 As String, ByVal i As Integer)
-        ' values holds v1 - 1 entries. Columns 1 to v1 - 1 of row i are sorted ascending, and
-        ' column 0 is untouched. For example, v1 = 4 sorts columns 1, 2 and 3. Any v2 other than
-        ' "a", "b" or "c" leaves every array unchanged.
-        Dim values(v1 - 2) As Single
+    Private Sub sort(ByVal nCategories As Integer, ByVal parameter As String, ByVal i As Integer)
+        ' values holds nCategories - 1 entries. Columns 1 to nCategories - 1 of row i are sorted
+        ' ascending, and column 0 is untouched. For example, nCategories = 4 sorts columns 1, 2 and
+        ' 3. Any parameter other than "a", "b" or "c" leaves every array unchanged.
+        Dim values(nCategories - 2) As Single
         Dim j As Integer
 
-        For j = 0 To v1 - 2
-            If v2 = "a" Then values(j) = a(i, j + 1)
-            If v2 = "b" Then values(j) = b(i, j + 1)
-            If v2 = "c" Then values(j) = c(i, j + 1)
+        For j = 0 To nCategories - 2
+            If parameter = "a" Then values(j) = a(i, j + 1)
+            If parameter = "b" Then values(j) = b(i, j + 1)
+            If parameter = "c" Then values(j) = c(i, j + 1)
         Next
 
         Array.Sort(values)
 
-        For j = 0 To v1 - 2
-            If v2 = "a" Then a(i, j + 1) = values(j)
-            If v2 = "b" Then b(i, j + 1) = values(j)
-            If v2 = "c" Then c(i, j + 1) = values(j)
+        For j = 0 To nCategories - 2
+            If parameter = "a" Then a(i, j + 1) = values(j)
+            If parameter = "b" Then b(i, j + 1) = values(j)
+            If parameter = "c" Then c(i, j + 1) = values(j)
         Next
 
     End Sub

@@ -352,7 +352,7 @@ Partial Public Class form1
         FileClose(33)
     End Sub
 
-    Private Sub ThetaGrid_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles ThetaGrid.CellEndEdit
+    Private Sub ThetaGrid_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles ThetaGrid.CellEndEdit
 
         ComputeDescriptTheta()
 
@@ -395,7 +395,7 @@ Partial Public Class form1
         Label36.Text = "SD = " & Format(thetaSD, "0.000")
     End Sub
 
-    Private Sub Form1_MouseUp(sender As Object, e As MouseEventArgs) Handles ThetaGrid.DoubleClick
+    Private Sub ThetaGrid_DoubleClick(sender As Object, e As MouseEventArgs) Handles ThetaGrid.DoubleClick
         If (e.Button = MouseButtons.Right) Then
             Dim ithetaline As Integer = ThetaGrid.CurrentRow.Index
             ThetaGrid.Rows.RemoveAt(ithetaline)
@@ -405,7 +405,7 @@ Partial Public Class form1
         End If
     End Sub
 
-    Private Sub ThetaGrid_CellContentClick_2(sender As Object, e As DataGridViewCellEventArgs) Handles ThetaGrid.CellValueChanged
+    Private Sub ThetaGrid_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles ThetaGrid.CellValueChanged
         ComputeDescriptTheta()
         Application.DoEvents()
     End Sub
