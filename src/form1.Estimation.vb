@@ -857,20 +857,15 @@ RT_3:
     ''' </summary>
     Private Function ComputeRawScore(ByVal itemSet(,,) As Integer, ByVal i As Integer, ByVal k As Integer)
 
-        Dim tmp_length As Integer
-        tmp_length = k
-
         Dim itemNo As Integer
-        Dim item_score As Integer
 
         Dim itemScore As Integer
 
         itemScore = 0
 
-        For itemNo = 1 To tmp_length
+        For itemNo = 1 To k
 
-            item_score = itemSet(1, i, itemNo)
-            itemScore = itemScore + item_score
+            itemScore = itemScore + itemSet(1, i, itemNo)
 
         Next
 
